@@ -162,9 +162,9 @@ Public Class FrmAnalisisMasivoFacturas
         dgv.EnableHeadersVisualStyles = False
         dgv.ColumnHeadersDefaultCellStyle.BackColor = ColorTranslator.FromHtml("#400040")
         dgv.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
-        dgv.ColumnHeadersDefaultCellStyle.Font = New Drawing.Font("Tahoma", 8.25!, FontStyle.Bold)
+        dgv.ColumnHeadersDefaultCellStyle.Font = New System.Drawing.Font("Tahoma", 8.25!, FontStyle.Bold)
         dgv.AlternatingRowsDefaultCellStyle.BackColor = ColorTranslator.FromHtml("#F4EFF4")
-        dgv.DefaultCellStyle.Font = New Drawing.Font("Tahoma", 8.25!)
+        dgv.DefaultCellStyle.Font = New System.Drawing.Font("Tahoma", 8.25!)
         dgv.SelectionMode = DataGridViewSelectionMode.FullRowSelect
     End Sub
 
@@ -919,8 +919,6 @@ Public Class FrmAnalisisMasivoFacturas
 
         Try
             Me.Cursor = Cursors.WaitCursor
-            ' EPPlus requires LicenseContext to be set before an ExcelPackage is created.
-            ExcelPackage.LicenseContext = LicenseContext.Commercial
 
             '### Resumen de facturas: sin la columna Id (interna)
             Dim dtFac As DataTable = dtFacturas.Copy()

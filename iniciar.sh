@@ -1,0 +1,11 @@
+#!/usr/bin/env bash
+# Compila y arranca el programa bajo Mono en español de México (en Xvfb si no hay pantalla).
+set -euo pipefail
+cd "$(dirname "$0")"
+dotnet build src/cyleDor.vbproj -c Release
+export LANG=es_MX.UTF-8
+if [ -n "${DISPLAY:-}" ]; then
+    mono src/bin/Release/net48/cyleDor.exe
+else
+    xvfb-run -a -s "-screen 0 1280x1024x24" mono src/bin/Release/net48/cyleDor.exe
+fi

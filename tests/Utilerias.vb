@@ -1,0 +1,130 @@
+Imports System.Reflection
+
+''' <summary>
+''' Ayudas de las pruebas: alcanzar los miembros privados de las pantallas como los alcanza el
+''' programa (controles, manejadores) y contestar los cuadros modales que abren.
+''' </summary>
+Public Module Utilerias
+
+    Private Const Todo As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or
+                                         BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' Un campo o control de la forma, por nombre.
+    Public Function Campo(Of T)(ByVal objeto As Object, ByVal nombre As String) As T
+        Dim tipo As Type = objeto.GetType()
+        While tipo IsNot Nothing
+            Dim f = tipo.GetField(nombre, Todo Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return CType(f.GetValue(objeto), T)
+            Dim p = tipo.GetProperty(nombre, Todo Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing AndAlso p.GetIndexParameters().Length = 0 Then Return CType(p.GetValue(objeto), T)
+            tipo = tipo.BaseType
+        End While
+        Throw New MissingMemberException(objeto.GetType().Name, nombre)
+    End Function
+
+    ''' Llama un método (manejador) privado de la forma.
+    Public Function Invoca(ByVal objeto As Object, ByVal nombre As String, ParamArray args() As Object) As Object
+        Return objeto.GetType().GetMethod(nombre, Todo).Invoke(objeto, args)
+    End Function
+
+    ''' La instancia por omisión de una forma (My.Forms), como la usa el programa.
+    Public Function FormaPorOmision(ByVal nombre As String) As Form
+        Dim ensamblado = GetType(cyleDor.MdiPrincipal).Assembly
+        Dim proyecto = ensamblado.GetType("cyleDor.My.MyProject")
+        Dim formas = proyecto.GetProperty("Forms", Todo).GetValue(Nothing)
+        Return CType(formas.GetType().GetProperty(nombre, Todo).GetValue(formas), Form)
+    End Function
+
+    ''' Deja correr los mensajes pendientes de la interfaz.
+    Public Sub Procesa()
+        For i = 1 To 5
+            Application.DoEvents()
+        Next
+    End Sub
+
+End Module
+
+''' <summary>
+''' Contesta, en orden, los cuadros modales (MsgBox, diálogos) que se abran mientras vive, y
+''' guarda el texto de cada uno. Una respuesta de texto es la ruta que se escribe en un
+''' diálogo de archivo antes de aceptarlo.
+''' </summary>
+Public Class Dialogos
+    Implements IDisposable
+
+    Public ReadOnly Textos As New List(Of String)
+    Private ReadOnly respuestas As New Queue(Of Object)
+    Private WithEvents reloj As New Timer With {.Interval = 50}
+
+    Public Sub New(ParamArray respuestas() As Object)
+        For Each r In respuestas
+            Me.respuestas.Enqueue(r)
+        Next
+        reloj.Start()
+    End Sub
+
+    Private Sub reloj_Tick(sender As Object, e As EventArgs) Handles reloj.Tick
+        For Each f As Form In Application.OpenForms
+            If Not f.Modal OrElse Not f.Visible Then Continue For
+            Dim texto = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Textos.Add(If(texto Is Nothing, f.Text, CStr(texto.GetValue(f))))
+            Dim respuesta As Object = If(respuestas.Count > 0, respuestas.Dequeue(), DialogResult.OK)
+            If TypeOf respuesta Is String Then
+                Dim nombre = Controles(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                nombre.Text = CStr(respuesta)
+                CType(f.AcceptButton, Button).PerformClick()
+            Else
+                f.DialogResult = CType(respuesta, DialogResult)
+            End If
+            Exit For
+        Next
+    End Sub
+
+    Private Shared Iterator Function Controles(ByVal padre As Control) As IEnumerable(Of Control)
+        For Each hijo As Control In padre.Controls
+            Yield hijo
+            For Each nieto In Controles(hijo)
+                Yield nieto
+            Next
+        Next
+    End Function
+
+    Public ReadOnly Property Todos As String
+        Get
+            Return String.Join(vbLf, Textos)
+        End Get
+    End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        reloj.Stop()
+        reloj.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+''' Cambia, mientras vive, la cadena de conexión "ERP" que lee Glb_cnnServer.
+''' </summary>
+Public Class OtraConexion
+    Implements IDisposable
+
+    Private ReadOnly anterior As String
+
+    Public Sub New(ByVal cadena As String)
+        anterior = Cambia(cadena)
+    End Sub
+
+    Private Shared Function Cambia(ByVal cadena As String) As String
+        Dim ajuste = System.Configuration.ConfigurationManager.ConnectionStrings("ERP")
+        For Each nombre In {"readOnly", "_bReadOnly"}
+            Dim f = GetType(System.Configuration.ConfigurationElement).GetField(nombre, BindingFlags.Instance Or BindingFlags.NonPublic)
+            If f IsNot Nothing Then f.SetValue(ajuste, False)
+        Next
+        Dim previa = ajuste.ConnectionString
+        ajuste.ConnectionString = cadena
+        Return previa
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Cambia(anterior)
+    End Sub
+End Class
