@@ -1,8 +1,10 @@
 #!/usr/bin/env bash
-# Compila y arranca el programa bajo Mono en español de México (en Xvfb si no hay pantalla).
+# Compila y arranca el programa bajo Mono en español de México (en Xvfb si no hay pantalla), con
+# PostgreSQL y el sustituto de SQL Server (.ci/servicios.sh), que se detienen al cerrarlo.
 set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build src/cyleDor.vbproj -c Release
+source .ci/servicios.sh
 export LANG=es_MX.UTF-8
 if [ -n "${DISPLAY:-}" ]; then
     mono src/bin/Release/net48/cyleDor.exe

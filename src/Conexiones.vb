@@ -1,5 +1,7 @@
 Imports System.Configuration
 Imports System.Data.SqlClient
+Imports System.IO
+Imports OfficeOpenXml
 
 ''' <summary>
 ''' Funciones de acceso al ERP compartidas por las pantallas.
@@ -13,17 +15,88 @@ Public Module Conexiones
         Return cnn
     End Function
 
-    ''' Llena los valores globales con la configuración del programa (App.config).
+    ''' Llena los valores globales con la configuración del programa (App.config) y los datos del
+    ''' usuario configurado en Gob_Usuarios.
     Public Sub CargaConfiguracion()
         Dim cfg = ConfigurationManager.AppSettings
         Glb_Usuario = cfg("Usuario")
-        Glb_NombreUsuario = cfg("Usuario")
         Glb_Id_Empresa = cfg("IdEmpresa")
         Glb_Id_Modulo = cfg("IdModulo")
         Glb_Modulo = cfg("Modulo")
         Glb_Prefijo_Reporte = cfg("PrefijoReporte")
         GlbRutaAccesoReportes = cfg("RutaReportes")
         GlbRUTA_LINK_AUT_ORDENCOMPRA = cfg("LinkAutOrdenCompra")
+
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Select ID, Nombre From Gob_Usuarios Where Usuario = @Usuario", cnn)
+            cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+            Using lector = cmd.ExecuteReader()
+                If lector.Read() Then
+                    Glb_Id_Usuario = CInt(lector("ID"))
+                    Glb_NombreUsuario = Trim(lector("Nombre"))
+                End If
+            End Using
+        End Using
+    End Sub
+
+    ''' Llena el combo con las sucursales de la empresa, encabezadas por "TODAS" cuando se pide, sin
+    ''' las que trae excluir.
+    Public Sub pubRellenarCboSucursales(ByVal combo As ComboBox, ByVal conTodas As Boolean, ByVal excluir() As String)
+        If conTodas AndAlso Not combo.Items.Contains("TODAS") Then combo.Items.Insert(0, "TODAS")
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Select Id_Sucursal From Sucursales Where Id_Empresa = @IdEmpresa Order By Id_Sucursal", cnn)
+            cmd.Parameters.AddWithValue("@IdEmpresa", Glb_Id_Empresa)
+            Using lector = cmd.ExecuteReader()
+                While lector.Read()
+                    Dim sucursal As String = Trim(lector("Id_Sucursal"))
+                    If Not excluir.Contains(sucursal) AndAlso Not combo.Items.Contains(sucursal) Then combo.Items.Add(sucursal)
+                End While
+            End Using
+        End Using
+    End Sub
+
+    ''' Clasificación de los artículos por movimiento de una sucursal ("" = todas).
+    Public Function ALM_SP_RPT_CLAS_X_MOV_1(ByVal sucursal As String) As DataTable
+        Dim sql As String = "Select TIPO, CLAVE, CLASIFICACION, ID_SUCURSAL, ARANCEL, ARTICULO, NOMBRE, DIVISION, DEPTO, " &
+                            "FAMILIA, UNIDADVTA, EXISTENCIA, COSTO_MN, COSTO_USD, ULT_COSTO, COSTO_PROM, NUM_FACT, UNI_FACT, " &
+                            "NUM_DEVO, UNI_DEVO, NUM_CANC, UNI_CANC, ULT_ENT, FEC_ENT, ULT_FAC, FEC_FAC " &
+                            "From ClasificacionArtxMov Where Id_Empresa = @IdEmpresa"
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand(sql, cnn)
+            cmd.Parameters.AddWithValue("@IdEmpresa", Glb_Id_Empresa)
+            If sucursal <> "" Then
+                cmd.CommandText &= " And ID_SUCURSAL = @Sucursal"
+                cmd.Parameters.AddWithValue("@Sucursal", sucursal)
+            End If
+            cmd.CommandText &= " Order By ID_SUCURSAL, TIPO, ARTICULO"
+            Dim tabla As New DataTable
+            tabla.Load(cmd.ExecuteReader())
+            Return tabla
+        End Using
+    End Function
+
+    ''' Escribe las columnas y renglones visibles del grid en un libro de Excel que nombra el usuario.
+    Public Sub Exporta_a_Excel(ByVal grid As DataGridView)
+        Dim dialogo As New SaveFileDialog With {.Filter = "Libro de Excel|*.xlsx", .FileName = "Exportacion.xlsx",
+                                                .Title = "Exportar a Excel"}
+        If dialogo.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Dim columnas = grid.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+        Using pkg As New ExcelPackage()
+            Dim hoja = pkg.Workbook.Worksheets.Add("Datos")
+            For c = 0 To columnas.Count - 1
+                hoja.Cells(1, c + 1).Value = columnas(c).HeaderText
+            Next
+            Dim fila As Integer = 1
+            For Each renglon As DataGridViewRow In grid.Rows
+                If Not renglon.Visible Then Continue For
+                fila += 1
+                For c = 0 To columnas.Count - 1
+                    Dim valor = renglon.Cells(columnas(c).Index).Value
+                    hoja.Cells(fila, c + 1).Value = If(IsDBNull(valor), Nothing, valor)
+                Next
+            Next
+            pkg.SaveAs(New FileInfo(dialogo.FileName))
+        End Using
     End Sub
 
 End Module

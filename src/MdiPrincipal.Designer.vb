@@ -20,6 +20,7 @@ Partial Class MdiPrincipal
         Me.MenuPrincipal = New System.Windows.Forms.MenuStrip()
         Me.mnuCompras = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuAnalisisFacturas = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuClasificacionArtxMov = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSalir = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuPrincipal.SuspendLayout()
         Me.SuspendLayout()
@@ -34,7 +35,7 @@ Partial Class MdiPrincipal
         '
         'mnuCompras
         '
-        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAnalisisFacturas})
+        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAnalisisFacturas, Me.mnuClasificacionArtxMov})
         Me.mnuCompras.Name = "mnuCompras"
         Me.mnuCompras.Text = "&Compras"
         '
@@ -42,6 +43,11 @@ Partial Class MdiPrincipal
         '
         Me.mnuAnalisisFacturas.Name = "mnuAnalisisFacturas"
         Me.mnuAnalisisFacturas.Text = "Análisis masivo de facturas CFDI"
+        '
+        'mnuClasificacionArtxMov
+        '
+        Me.mnuClasificacionArtxMov.Name = "mnuClasificacionArtxMov"
+        Me.mnuClasificacionArtxMov.Text = "Clasificación de artículos por movimiento"
         '
         'mnuSalir
         '
@@ -69,5 +75,6 @@ Partial Class MdiPrincipal
     Friend WithEvents MenuPrincipal As System.Windows.Forms.MenuStrip
     Friend WithEvents mnuCompras As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAnalisisFacturas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuClasificacionArtxMov As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSalir As System.Windows.Forms.ToolStripMenuItem
 End Class

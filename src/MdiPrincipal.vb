@@ -18,6 +18,10 @@ Public Class MdiPrincipal
         AbrePantalla(FrmAnalisisMasivoFacturas)
     End Sub
 
+    Private Sub mnuClasificacionArtxMov_Click(sender As Object, e As EventArgs) Handles mnuClasificacionArtxMov.Click
+        AbrePantalla(FrmClasificacionArtxMov)
+    End Sub
+
     Private Sub mnuSalir_Click(sender As Object, e As EventArgs) Handles mnuSalir.Click
         Me.Close()
     End Sub

@@ -137,6 +137,24 @@ Public Class PruebasAnalisisFacturas
     End Sub
 
     <Test>
+    Public Sub LaRevisionContraElErpLlenaOcYProveedor()
+        Ejecuta("Insert Into rel_pedidos_xml (UUID, Pedido) Values (@p0, '0000000100'), (@p0, '0000000100'), (@p0, '0000000205')", Uuid1)
+        Ejecuta("Insert Into Proveedores (Id_Empresa, Proveedor, Nombre, Rfc) Values ('01', 'P001', 'PROVEEDOR UNO', 'aaa010101aaa')")
+        Try
+            Carga()
+        Finally
+            Ejecuta("Delete From rel_pedidos_xml")
+            Ejecuta("Delete From Proveedores Where Proveedor = 'P001'")
+        End Try
+        Assert.That(Tabla("dtErrores").Select("Archivo = '(conexión ERP)'"), [Is].Empty)
+        Assert.That(Factura("F1.xml")("OC"), [Is].EqualTo("0000000100, 0000000205"))
+        Assert.That(Factura("F2.xml")("OC"), [Is].EqualTo(""))
+        Assert.That(Factura("F2.xml")("Prov ERP"), [Is].EqualTo("Sí"))
+        Assert.That(Factura("F9.xml")("Prov ERP"), [Is].EqualTo("NO"))
+        Assert.That(Tabla("dtProveedores").Select("RFC = 'AAA010101AAA'").Single()("Prov ERP"), [Is].EqualTo("Sí"))
+    End Sub
+
+    <Test>
     Public Sub LaBusquedaFiltraYLosConceptosSiguenALaFactura()
         Carga()
         Dim grid = Campo(Of DataGridView)(forma, "dgvFacturas")

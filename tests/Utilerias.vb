@@ -128,3 +128,32 @@ Public Class OtraConexion
         Cambia(anterior)
     End Sub
 End Class
+
+''' <summary>
+''' Renglones de prueba escritos en el ERP por la misma conexión que usa el programa.
+''' </summary>
+Public Module BaseDeDatos
+
+    ''' Ejecuta la instrucción con los valores como @p0, @p1, ...; devuelve los renglones tocados.
+    Public Function Ejecuta(ByVal sql As String, ParamArray valores() As Object) As Integer
+        Using cnn = cyleDor.Conexiones.Glb_cnnServer()
+            Dim cmd As New SqlClient.SqlCommand(sql, cnn)
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            Return cmd.ExecuteNonQuery()
+        End Using
+    End Function
+
+    ''' El primer valor de la consulta.
+    Public Function Valor(ByVal sql As String, ParamArray valores() As Object) As Object
+        Using cnn = cyleDor.Conexiones.Glb_cnnServer()
+            Dim cmd As New SqlClient.SqlCommand(sql, cnn)
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+End Module

@@ -1,7 +1,7 @@
 ' Stand-in for SQL Server, used only to run and test cyleDor on this machine (no SQL Server here).
 ' This file turns the T-SQL that cyleDor sends into PostgreSQL: a small tokenizer (string literals
 ' and comments are skipped), a split of a batch into statements, and the rewrites the program needs
-' (Top n, Convert, IsNull, [names], T-SQL column types and Identity). The operators and functions
+' (Top n, Convert/Cast, IsNull, [names] and dbo., T-SQL column types and Identity). The operators and functions
 ' that need no rewrite (string +, Year, Month, Day, GetDate) are created in PostgreSQL by Program.vb.
 
 ''' <summary>One translated statement: PostgreSQL text, its first word, and the spelling of its names.</summary>
@@ -17,19 +17,18 @@ Public Module TSql
     Private ReadOnly DeclaredNames As New Concurrent.ConcurrentDictionary(Of String, String)
     Private ReadOnly Splitters As New HashSet(Of String) From {"CREATE", "ALTER", "DROP", "INSERT", "UPDATE", "DELETE"}
     Private ReadOnly SetOps As New HashSet(Of String) From {"UNION", "ALL", "EXCEPT", "INTERSECT"}
-    Private ReadOnly IgnoredSets As New HashSet(Of String) From {"NOCOUNT", "ANSI_NULLS", "QUOTED_IDENTIFIER", "ANSI_PADDING"}
 
     ''' <summary>Splits a T-SQL batch into statements and translates each one.</summary>
     Public Function Translate(batch As String) As List(Of PgStatement)
         Dim result As New List(Of PgStatement)
         For Each st In Split(Tokenize(batch))
             Dim words = st.Where(Function(x) x <> " ").Select(Function(x) x.ToUpperInvariant()).ToList()
-            If words.Count = 0 OrElse (words(0) = "SET" AndAlso words.Count > 1 AndAlso IgnoredSets.Contains(words(1))) Then Continue For
+            If words.Count = 0 Then Continue For
             Dim ddl = words(0) = "CREATE" OrElse words(0) = "ALTER"
             Dim names As New Dictionary(Of String, String)
             For Each w In st.Where(Function(x) Char.IsLetter(x(0)) OrElse x(0) = "_"c OrElse x(0) = "["c)
                 Dim name = w.Trim("["c, "]"c)
-                names(name.ToLowerInvariant()) = name
+                If Not names.ContainsKey(name.ToLowerInvariant()) Then names(name.ToLowerInvariant()) = name
                 If ddl Then DeclaredNames(name.ToLowerInvariant()) = name
             Next
             result.Add(New PgStatement With {.Sql = Rewrite(st, ddl), .Verb = words(0), .Names = names})
@@ -48,31 +47,37 @@ Public Module TSql
     Private Function Tokenize(s As String) As List(Of String)
         Dim t As New List(Of String), i = 0
         While i < s.Length
-            Dim c = s(i), j = i + 1
+            Dim c = s(i), j = i + 1, blank = False
             If Char.IsWhiteSpace(c) Then
                 While j < s.Length AndAlso Char.IsWhiteSpace(s(j)) : j += 1 : End While
-                c = " "c
+                blank = True
             ElseIf c = "-"c AndAlso j < s.Length AndAlso s(j) = "-"c Then
                 While j < s.Length AndAlso s(j) <> vbLf : j += 1 : End While
-                c = " "c
+                blank = True
             ElseIf c = "/"c AndAlso j < s.Length AndAlso s(j) = "*"c Then
                 j = s.IndexOf("*/", j + 1) : j = If(j < 0, s.Length, j + 2)
-                c = " "c
+                blank = True
             ElseIf (c = "N"c OrElse c = "n"c) AndAlso j < s.Length AndAlso s(j) = "'"c Then
-                i += 1 : Continue While ' N'texto' is a plain string literal in PostgreSQL
+                i = j : Continue While ' N'texto' is a plain string literal in PostgreSQL
             ElseIf c = "'"c OrElse c = "["c OrElse c = """"c Then
                 Dim close = If(c = "["c, "]"c, c)
                 Do
                     While j < s.Length AndAlso s(j) <> close : j += 1 : End While
                     j += 1
                 Loop While c = "'"c AndAlso j < s.Length AndAlso s(j) = "'"c
-            ElseIf Char.IsLetterOrDigit(c) OrElse "_@#$.".Contains(c) AndAlso c <> "."c Then
-                While j < s.Length AndAlso (Char.IsLetterOrDigit(s(j)) OrElse "_@#$".Contains(s(j)) OrElse
-                                            (Char.IsDigit(c) AndAlso s(j) = "."c)) : j += 1 : End While
+            ElseIf Char.IsLetterOrDigit(c) OrElse "_@#$".Contains(c) Then
+                While j < s.Length AndAlso (Char.IsLetterOrDigit(s(j)) OrElse "_@#$".Contains(s(j)) OrElse (Char.IsDigit(c) AndAlso s(j) = "."c))
+                    j += 1
+                End While
             ElseIf j < s.Length AndAlso {"<>", ">=", "<=", "!=", "::", "||"}.Contains(s.Substring(i, 2)) Then
                 j += 1
             End If
-            t.Add(If(c = " "c AndAlso Not Char.IsWhiteSpace(s(i)) OrElse Char.IsWhiteSpace(c), " ", s.Substring(i, Math.Min(j, s.Length) - i)))
+            j = Math.Min(j, s.Length)
+            If Not blank Then
+                t.Add(s.Substring(i, j - i))
+            ElseIf t.Count > 0 AndAlso t(t.Count - 1) <> " " Then
+                t.Add(" ")
+            End If
             i = j
         End While
         Return t
@@ -86,7 +91,7 @@ Public Module TSql
             If tok = "(" Then depth += 1
             If tok = ")" Then depth -= 1
             Dim starts = depth = 0 AndAlso first <> "" AndAlso (
-                (Splitters.Contains(u) AndAlso prev <> "ON" AndAlso Not (first = "ALTER" AndAlso (u = "ALTER" OrElse u = "DROP"))) OrElse
+                (Splitters.Contains(u) AndAlso Not (prev = "ON" AndAlso (u = "DELETE" OrElse u = "UPDATE")) AndAlso Not (first = "ALTER" AndAlso (u = "ALTER" OrElse u = "DROP"))) OrElse
                 (u = "SELECT" AndAlso {"SELECT", "UPDATE", "DELETE"}.Contains(first) AndAlso Not SetOps.Contains(prev)))
             If starts OrElse (tok = ";" AndAlso depth = 0) Then
                 all.Add(cur) : cur = New List(Of String) : first = "" : prev = ""
@@ -113,19 +118,19 @@ Public Module TSql
             ElseIf (u = "CONVERT" OrElse u = "CAST") AndAlso nx < t.Count AndAlso t(nx) = "(" Then
                 Dim e = Close(t, nx), parts = TopLevel(t, nx + 1, e, If(u = "CAST", "AS", ","))
                 Dim typ = t.Skip(parts(0)).Take(parts(1) - parts(0)).ToList(), expr = t.Skip(parts(1) + 1).Take(If(parts.Count > 2, parts(2), e) - parts(1) - 1).ToList()
-                If u = "CAST" Then Dim x = typ : typ = expr : expr = x
+                If u = "CAST" Then
+                    Dim x = typ : typ = expr : expr = x
+                End If
                 sb.Append("CAST(" & Rewrite(expr, False) & " AS " & PgType(typ.Where(Function(x) x <> " ").ToList(), False) & ")")
                 i = e + 1 : prev = ")" : Continue While
             ElseIf u = "ISNULL" Then
                 tok = "COALESCE"
-            ElseIf ddl AndAlso (u = "CLUSTERED" OrElse u = "NONCLUSTERED") Then
-                i += 1 : Continue While
             ElseIf ddl AndAlso u = "IDENTITY" Then
                 Dim e = If(nx < t.Count AndAlso t(nx) = "(", Close(t, nx), i), args = TopLevel(t, nx + 1, e, ",")
                 tok = "GENERATED BY DEFAULT AS IDENTITY"
                 If e > i Then tok &= String.Format(" (START WITH {0} INCREMENT BY {1})", String.Concat(t.Skip(nx + 1).Take(args(1) - nx - 1)).Trim(), String.Concat(t.Skip(args(1) + 1).Take(e - args(1) - 1)).Trim())
                 i = e
-            ElseIf ddl AndAlso IsType(u) AndAlso (Char.IsLetter(prev(0)) OrElse prev(0) = "_"c OrElse prev(0) = """"c) AndAlso Not {"NOT", "NULL", "DEFAULT"}.Contains(prev) Then
+            ElseIf ddl AndAlso IsType(u) AndAlso prev <> "" AndAlso (Char.IsLetter(prev(0)) OrElse prev(0) = "_"c OrElse prev(0) = """"c) AndAlso Not {"NOT", "NULL", "DEFAULT"}.Contains(prev) Then
                 Dim e = If(nx < t.Count AndAlso t(nx) = "(", Close(t, nx), i)
                 tok = PgType(t.Skip(i).Take(e - i + 1).Where(Function(x) x <> " ").ToList(), True) : i = e
             ElseIf tok = "(" Then

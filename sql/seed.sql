@@ -1,0 +1,8 @@
+-- Lo mínimo para arrancar: una empresa, una sucursal y el usuario de la configuración (App.config).
+INSERT INTO Empresas (Id_Empresa, Nombre, Domicilio, CiudadEdoPais, Rfc, Telefono)
+VALUES ('01', 'CYLEDOR SA DE CV', 'AV. PRINCIPAL 100', 'MONTERREY, NUEVO LEON, MEXICO', 'CYL010101AB1', '81 0000 0000')
+GO
+INSERT INTO Sucursales (Id_Empresa, Id_Sucursal, Nombre) VALUES ('01', '01', 'MATRIZ')
+GO
+INSERT INTO Gob_Usuarios (Usuario, Nombre, Correo) VALUES ('ADMIN', 'ADMINISTRADOR', 'admin@localhost')
+GO
