@@ -18,11 +18,25 @@ CREATE TABLE Sucursales (
 )
 GO
 
+-- Autoriza: puede autorizar solicitudes (CargaSupervisores); AutorizaPedidos: también las de
+-- PEDIDOS (EsSupervisor). Depto: el departamento cuyas solicitudes autoriza.
 CREATE TABLE Gob_Usuarios (
     ID              Int Identity(1,1) NOT NULL PRIMARY KEY,
     Usuario         VarChar(20)  NOT NULL UNIQUE,
     Nombre          VarChar(60)  NOT NULL,
-    Correo          VarChar(100) NULL
+    Correo          VarChar(100) NULL,
+    Password        VarChar(30)  NOT NULL DEFAULT '',
+    Depto           VarChar(30)  NULL,
+    Autoriza        VarChar(2)   NOT NULL DEFAULT 'NO',
+    AutorizaPedidos VarChar(2)   NOT NULL DEFAULT 'NO'
+)
+GO
+
+-- Permisos de supervisor por usuario (frmSupervisor), p. ej. REIMP_PEDSININV.
+CREATE TABLE Gob_Permisos (
+    Usuario         VarChar(20)  NOT NULL,
+    Permiso         VarChar(30)  NOT NULL,
+    PRIMARY KEY (Usuario, Permiso)
 )
 GO
 
@@ -32,7 +46,50 @@ CREATE TABLE Proveedores (
     Nombre          VarChar(100) NOT NULL,
     Rfc             VarChar(13)  NULL,
     Estatus         VarChar(10)  NOT NULL DEFAULT 'NORMAL',
+    Tipo            VarChar(10)  NOT NULL DEFAULT 'PROVEEDOR',
     PRIMARY KEY (Id_Empresa, Proveedor)
+)
+GO
+
+-- Pedidos de compra. Estatus: CAPTURA, ACTUALIZAD, CANCELADO, CANCPOS. TempAutorizado es lo que
+-- la lista muestra como Autorizado (PENDIENTE, SI, NO); Id_Autorizacion, la solicitud que lleva.
+CREATE TABLE Pedidos (
+    Id_Empresa      VarChar(10)   NOT NULL,
+    Id_Sucursal     VarChar(10)   NOT NULL,
+    Pedido          VarChar(10)   NOT NULL PRIMARY KEY,
+    Fecha           DateTime      NOT NULL,
+    Tipo            VarChar(10)   NOT NULL,
+    Formato         VarChar(15)   NULL,
+    Proveedor       VarChar(10)   NOT NULL,
+    Id_Cliente      VarChar(10)   NULL,
+    LimiteCompras   VarChar(30)   NULL,
+    Depto           VarChar(30)   NULL,
+    CentroGastos    VarChar(30)   NULL,
+    GrupoGastos     VarChar(30)   NULL,
+    Id_Comprador    VarChar(20)   NULL,
+    Id_Solicita     Int           NULL,
+    Solicita        VarChar(60)   NULL,
+    Id_Usuario      VarChar(20)   NULL,
+    Observ1         VarChar(250)  NULL,
+    Observ2         VarChar(250)  NULL,
+    Estatus         VarChar(10)   NOT NULL DEFAULT 'CAPTURA',
+    EstatusImp      VarChar(2)    NOT NULL DEFAULT 'NO',
+    Confirmo        VarChar(10)   NOT NULL DEFAULT 'PENDIENTE',
+    TempAccion      VarChar(20)   NULL,
+    TempAutorizado  VarChar(10)   NULL,
+    Id_Autorizacion Int           NULL,
+    CodigoDwh       VarChar(20)   NULL,
+    Moneda          VarChar(5)    NOT NULL DEFAULT 'MN',
+    AutoNumSuc      VarChar(10)   NULL,
+    Movimiento      VarChar(10)   NULL,
+    Articulos       Decimal(18,4) NOT NULL DEFAULT 0,
+    Cantidad        Decimal(18,4) NOT NULL DEFAULT 0,
+    Subtotal        Decimal(18,4) NOT NULL DEFAULT 0,
+    Impuestos       Decimal(18,4) NOT NULL DEFAULT 0,
+    Total           Decimal(18,4) NOT NULL DEFAULT 0,
+    RecArticulos    Decimal(18,4) NOT NULL DEFAULT 0,
+    RecCantidad     Decimal(18,4) NOT NULL DEFAULT 0,
+    Fum             DateTime      NULL
 )
 GO
 

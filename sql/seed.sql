@@ -4,5 +4,6 @@ VALUES ('01', 'CYLEDOR SA DE CV', 'AV. PRINCIPAL 100', 'MONTERREY, NUEVO LEON, M
 GO
 INSERT INTO Sucursales (Id_Empresa, Id_Sucursal, Nombre) VALUES ('01', '01', 'MATRIZ')
 GO
-INSERT INTO Gob_Usuarios (Usuario, Nombre, Correo) VALUES ('ADMIN', 'ADMINISTRADOR', 'admin@localhost')
+INSERT INTO Gob_Usuarios (Usuario, Nombre, Correo, Password, Depto, Autoriza, AutorizaPedidos)
+VALUES ('ADMIN', 'ADMINISTRADOR', 'admin@localhost', 'admin', 'COMPRAS', 'SI', 'SI')
 GO

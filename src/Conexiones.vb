@@ -99,4 +99,71 @@ Public Module Conexiones
         End Using
     End Sub
 
+    ''' Liga los usuarios al combo (se ve el nombre, el valor es la columna nombrada), encabezados
+    ''' por "TODOS" con valor 0 cuando se pide.
+    Public Sub CargaUsuarios(ByVal combo As ComboBox, ByVal conTodos As Boolean, ByVal campoValor As String)
+        Dim tabla As New DataTable
+        Using cnn = Glb_cnnServer()
+            tabla.Load(New SqlCommand("Select ID, Usuario, Nombre From Gob_Usuarios Order By Nombre", cnn).ExecuteReader())
+        End Using
+        If conTodos Then
+            Dim todos As DataRow = tabla.NewRow()
+            todos("Nombre") = "TODOS"
+            todos(campoValor) = 0
+            tabla.Rows.InsertAt(todos, 0)
+        End If
+        combo.DataSource = Nothing
+        combo.DisplayMember = "Nombre"
+        combo.ValueMember = campoValor
+        combo.DataSource = tabla
+    End Sub
+
+    ''' Liga al combo los usuarios que pueden autorizar, encabezados por "SELECCIONAR" con valor 0.
+    Public Sub CargaSupervisores(ByVal combo As ComboBox)
+        Dim tabla As New DataTable
+        Using cnn = Glb_cnnServer()
+            tabla.Load(New SqlCommand("Select ID, Nombre From Gob_Usuarios Where Autoriza = 'SI' Order By Nombre", cnn).ExecuteReader())
+        End Using
+        Dim ninguno As DataRow = tabla.NewRow()
+        ninguno("ID") = 0
+        ninguno("Nombre") = "SELECCIONAR"
+        tabla.Rows.InsertAt(ninguno, 0)
+        combo.DataSource = Nothing
+        combo.DisplayMember = "Nombre"
+        combo.ValueMember = "ID"
+        combo.DataSource = tabla
+    End Sub
+
+    ''' Número del mes (ENERO = 1 ... DICIEMBRE = 12); 0 si el nombre no es un mes.
+    Public Function NumMes(ByVal nombre As String) As Integer
+        Dim meses() As String = {"ENERO", "FEBRERO", "MARZO", "ABRIL", "MAYO", "JUNIO", "JULIO", "AGOSTO",
+                                 "SEPTIEMBRE", "OCTUBRE", "NOVIEMBRE", "DICIEMBRE"}
+        Return Array.IndexOf(meses, UCase(Trim(nombre))) + 1
+    End Function
+
+    ''' Selecciona todo el texto de la caja al entrar a ella.
+    Public Sub pubResalta(ByVal caja As TextBox)
+        caja.SelectAll()
+    End Sub
+
+    ''' Nombre del proveedor de ese tipo en la empresa; deja su estatus en Glb_EstatusProveedor
+    ''' ("" ambos si no existe).
+    Public Function TraeProveedor(ByVal proveedor As String, ByVal sucursal As String, ByVal tipo As String) As String
+        Glb_EstatusProveedor = ""
+        TraeProveedor = ""
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Select Nombre, Estatus From Proveedores Where Id_Empresa = @IdEmpresa " &
+                                      "And Proveedor = @Proveedor And Tipo = @Tipo", cnn)
+            cmd.Parameters.AddWithValue("@IdEmpresa", Glb_Id_Empresa)
+            cmd.Parameters.AddWithValue("@Proveedor", proveedor)
+            cmd.Parameters.AddWithValue("@Tipo", tipo)
+            Using lector = cmd.ExecuteReader()
+                If lector.Read() Then
+                    TraeProveedor = Trim(lector("Nombre"))
+                    Glb_EstatusProveedor = Trim(lector("Estatus"))
+                End If
+            End Using
+        End Using
+    End Function
+
 End Module
