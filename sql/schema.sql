@@ -89,6 +89,13 @@ CREATE TABLE Pedidos (
     Total           Decimal(18,4) NOT NULL DEFAULT 0,
     RecArticulos    Decimal(18,4) NOT NULL DEFAULT 0,
     RecCantidad     Decimal(18,4) NOT NULL DEFAULT 0,
+    Afectacion      VarChar(20)   NULL,
+    Pendiente       Decimal(18,4) NOT NULL DEFAULT 0,
+    Costo           Decimal(18,4) NOT NULL DEFAULT 0,
+    RecCosto        Decimal(18,4) NOT NULL DEFAULT 0,
+    Neto            Decimal(18,4) NOT NULL DEFAULT 0,
+    RecNeto         Decimal(18,4) NOT NULL DEFAULT 0,
+    ImpIva          Decimal(18,4) NOT NULL DEFAULT 0,
     Fum             DateTime      NULL
 )
 GO
@@ -130,5 +137,84 @@ CREATE TABLE ClasificacionArtxMov (
     ULT_FAC         VarChar(20)   NULL,
     FEC_FAC         VarChar(10)   NULL,
     PRIMARY KEY (Id_Empresa, ID_SUCURSAL, ARTICULO)
+)
+GO
+
+-- Renglones de servicio de un pedido sin inventario.
+CREATE TABLE PedidoServicios (
+    Id_Empresa      VarChar(10)   NOT NULL,
+    Pedido          VarChar(10)   NOT NULL,
+    Renglon         Int           NOT NULL,
+    Concepto        VarChar(100)  NOT NULL,
+    Id_Sucursal1    VarChar(10)   NULL,
+    Pedida          Decimal(18,4) NOT NULL DEFAULT 0,
+    Costo           Decimal(18,4) NOT NULL DEFAULT 0,
+    ImpIva          Decimal(18,4) NOT NULL DEFAULT 0,
+    Descto          Decimal(18,4) NOT NULL DEFAULT 0,
+    CostoNeto       Decimal(18,4) NOT NULL DEFAULT 0,
+    Recibida        Decimal(18,4) NOT NULL DEFAULT 0,
+    CantPendiente   Decimal(18,4) NOT NULL DEFAULT 0,
+    PRIMARY KEY (Pedido, Renglon)
+)
+GO
+
+-- Solicitudes de autorización de pedidos. Autorizado: PENDIENTE, AUTORIZADO, RECHAZADO;
+-- id_autoriza: el usuario (Gob_Usuarios.ID) que la autoriza; Autoriza, su nombre.
+CREATE TABLE comhistorialAutorizaciones (
+    id_autorizacion    Int Identity(1,1) NOT NULL PRIMARY KEY,
+    id_empresa         VarChar(10)   NOT NULL,
+    Id_Sucursal        VarChar(10)   NULL,
+    Pedido             VarChar(10)   NOT NULL,
+    FechaSolicitud     DateTime      NOT NULL,
+    id_Solicita        Int           NULL,
+    id_autoriza        Int           NULL,
+    Autoriza           VarChar(60)   NULL,
+    Autorizado         VarChar(10)   NOT NULL DEFAULT 'PENDIENTE',
+    EstatusAutorizacion VarChar(10)  NOT NULL DEFAULT 'ACTIVA',
+    FechaAutorizacion  DateTime      NULL
+)
+GO
+
+-- Movimientos contables (pólizas); Referencia lleva el documento de origen, p. ej. el pedido.
+CREATE TABLE CtbMovimientos (
+    Id_Empresa      VarChar(10)   NOT NULL,
+    Poliza          VarChar(15)   NOT NULL,
+    Fecha           DateTime      NOT NULL,
+    Cuenta          VarChar(30)   NOT NULL,
+    Concepto        VarChar(100)  NULL,
+    Referencia      VarChar(20)   NULL,
+    Cargo           Decimal(18,2) NOT NULL DEFAULT 0,
+    Abono           Decimal(18,2) NOT NULL DEFAULT 0
+)
+GO
+
+CREATE TABLE Clientes (
+    Id_Cliente      VarChar(10)   NOT NULL PRIMARY KEY,
+    Nombre          VarChar(100)  NOT NULL
+)
+GO
+
+CREATE TABLE Articulos (
+    Articulo        VarChar(20)   NOT NULL PRIMARY KEY,
+    Nombre          VarChar(100)  NOT NULL
+)
+GO
+
+-- Boletas de báscula de los fletes, por pedido, y las entradas de almacén de cada boleta.
+CREATE TABLE RelBoletasFletesPedido (
+    Pedido          VarChar(10)   NOT NULL,
+    Boleta          VarChar(15)   NOT NULL,
+    Tipo            VarChar(10)   NOT NULL,
+    PesoBruto       Decimal(18,2) NOT NULL DEFAULT 0,
+    PesoTara        Decimal(18,2) NOT NULL DEFAULT 0,
+    PesoNeto        Decimal(18,2) NOT NULL DEFAULT 0,
+    Procedencia     VarChar(60)   NULL,
+    Chofer          VarChar(60)   NULL
+)
+GO
+
+CREATE TABLE ComEntradas (
+    Boleta          VarChar(15)   NOT NULL,
+    CodArticulo     VarChar(20)   NOT NULL
 )
 GO

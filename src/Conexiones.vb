@@ -166,4 +166,44 @@ Public Module Conexiones
         End Using
     End Function
 
+    ''' Registra la decisión sobre la solicitud ("SI" = AUTORIZADO, si no RECHAZADO) y deja el
+    ''' pedido autorizado o no (SI / NO).
+    Public Sub SP_AutorizaOrdenCompra(ByVal idAutorizacion As String, ByVal pedido As String, ByVal autoriza As String)
+        Dim valor As String = If(UCase(Trim(autoriza)) = "SI", "SI", "NO")
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Update comhistorialAutorizaciones Set Autorizado = @Autorizado, FechaAutorizacion = @Fecha " &
+                                      "Where id_autorizacion = @IdAutorizacion", cnn)
+            cmd.Parameters.AddWithValue("@Autorizado", If(valor = "SI", "AUTORIZADO", "RECHAZADO"))
+            cmd.Parameters.AddWithValue("@Fecha", Date.Now)
+            cmd.Parameters.AddWithValue("@IdAutorizacion", CInt(idAutorizacion))
+            cmd.ExecuteNonQuery()
+            cmd = New SqlCommand("Update Pedidos Set TempAutorizado = @Valor, Confirmo = @Valor " &
+                                 "Where Pedido = @Pedido And Id_Empresa = @IdEmpresa", cnn)
+            cmd.Parameters.AddWithValue("@Valor", valor)
+            cmd.Parameters.AddWithValue("@Pedido", pedido)
+            cmd.Parameters.AddWithValue("@IdEmpresa", Glb_Id_Empresa)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' Deja en Glb_NombreCliente el nombre del cliente ("" si no existe).
+    Public Sub CLI_SP_TraerDatosxCliente(ByVal cliente As String)
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Select Nombre From Clientes Where Id_Cliente = @IdCliente", cnn)
+            cmd.Parameters.AddWithValue("@IdCliente", cliente)
+            Glb_NombreCliente = Trim(If(cmd.ExecuteScalar(), "").ToString())
+        End Using
+    End Sub
+
+    ''' Quita la boleta de ese tipo del pedido; True cuando la quitó.
+    Public Function EliminaBoletaFletesDet(ByVal pedido As String, ByVal boleta As String, ByVal tipo As String) As Boolean
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Delete From RelBoletasFletesPedido Where Pedido = @Pedido And Boleta = @Boleta And Tipo = @Tipo", cnn)
+            cmd.Parameters.AddWithValue("@Pedido", pedido)
+            cmd.Parameters.AddWithValue("@Boleta", boleta)
+            cmd.Parameters.AddWithValue("@Tipo", tipo)
+            Return cmd.ExecuteNonQuery() > 0
+        End Using
+    End Function
+
 End Module

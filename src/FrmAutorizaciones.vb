@@ -329,6 +329,9 @@ L3:
 
             Case "COLBOLETAS"
                 ValoresBoletasNew = False
+                frmVerBoletasFletes.TxtPedido.Text = NumPedido
+                frmVerBoletasFletes.TxtTipo.Text = GlbTipoPedido
+                frmVerBoletasFletes.ShowDialog()
 
             Case "COLGASTADO"
                 Dim frm As New FrmResumenGastos
@@ -416,7 +419,7 @@ L3:
                 pedido = Trim(Grid.Rows(i).Cells("ColPedido").Value.ToString)
                 chk = Trim(Grid.Rows(i).Cells("ColChk").Value)
                 If i < FilasMod.Length Then
-                    FilasMod(i) = False
+                    FilasMod(i) = chk
                 End If
                 If chk = True Then
                     ' Each marked row is approved in its own call. If one call throws, the loop

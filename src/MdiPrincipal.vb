@@ -14,6 +14,10 @@ Public Class MdiPrincipal
         pantalla.Activate()
     End Sub
 
+    Private Sub mnuAutorizaciones_Click(sender As Object, e As EventArgs) Handles mnuAutorizaciones.Click
+        AbrePantalla(frmAutorizaciones)
+    End Sub
+
     Private Sub mnuAnalisisFacturas_Click(sender As Object, e As EventArgs) Handles mnuAnalisisFacturas.Click
         AbrePantalla(FrmAnalisisMasivoFacturas)
     End Sub

@@ -47,13 +47,14 @@ End Module
 ''' <summary>
 ''' Contesta, en orden, los cuadros modales (MsgBox, diálogos) que se abran mientras vive, y
 ''' guarda el texto de cada uno. Una respuesta de texto es la ruta que se escribe en un
-''' diálogo de archivo antes de aceptarlo.
+''' diálogo de archivo antes de aceptarlo; una Action(Of Form) obra sobre la forma modal (y la cierra).
 ''' </summary>
 Public Class Dialogos
     Implements IDisposable
 
     Public ReadOnly Textos As New List(Of String)
     Private ReadOnly respuestas As New Queue(Of Object)
+    Private ReadOnly atendidas As New HashSet(Of Form)
     Private WithEvents reloj As New Timer With {.Interval = 50}
 
     Public Sub New(ParamArray respuestas() As Object)
@@ -64,12 +65,15 @@ Public Class Dialogos
     End Sub
 
     Private Sub reloj_Tick(sender As Object, e As EventArgs) Handles reloj.Tick
-        For Each f As Form In Application.OpenForms
-            If Not f.Modal OrElse Not f.Visible Then Continue For
+        ' El modal de más arriba es el último abierto; cada uno se contesta una sola vez.
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse()
+            If Not f.Modal OrElse Not f.Visible OrElse Not atendidas.Add(f) Then Continue For
             Dim texto = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
             Textos.Add(If(texto Is Nothing, f.Text, CStr(texto.GetValue(f))))
             Dim respuesta As Object = If(respuestas.Count > 0, respuestas.Dequeue(), DialogResult.OK)
-            If TypeOf respuesta Is String Then
+            If TypeOf respuesta Is Action(Of Form) Then
+                f.BeginInvoke(CType(respuesta, Action(Of Form)), f)
+            ElseIf TypeOf respuesta Is String Then
                 Dim nombre = Controles(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
                 nombre.Text = CStr(respuesta)
                 CType(f.AcceptButton, Button).PerformClick()
