@@ -132,3 +132,140 @@ CREATE TABLE ClasificacionArtxMov (
     PRIMARY KEY (Id_Empresa, ID_SUCURSAL, ARTICULO)
 )
 GO
+
+-- Solicitudes de aumento de límite (frmAbcSolicitudes): una por pedido enviado a autorizar por
+-- correo. IdAumento es el número que llevan las ligas OK/NO del correo (NumAumento).
+CREATE TABLE TareasAumentosLimites (
+    IdAumento       Int Identity(1,1) NOT NULL PRIMARY KEY,
+    FechaSol        DateTime      NOT NULL,
+    FechaAum        DateTime      NULL,
+    idSolicita      Int           NOT NULL,
+    idResponsable   Int           NOT NULL,
+    idEmpresa       VarChar(10)   NOT NULL,
+    idSucursal      VarChar(10)   NOT NULL,
+    idLimite        VarChar(30)   NULL,
+    Solicitante     VarChar(60)   NOT NULL,
+    Cantidad        Decimal(18,2) NOT NULL DEFAULT 0,
+    Concepto        VarChar(1000) NULL,
+    TipoAumento     VarChar(20)   NOT NULL,
+    Asunto          VarChar(250)  NULL,
+    Orden           VarChar(10)   NOT NULL,
+    Estatus         VarChar(10)   NOT NULL DEFAULT 'PENDIENTE'
+)
+GO
+
+CREATE TABLE Articulos (
+    Articulo        VarChar(20)   NOT NULL PRIMARY KEY,
+    Nombre          VarChar(100)  NOT NULL
+)
+GO
+
+-- Renglones de artículos de un pedido (pedidos de inventario).
+CREATE TABLE PedidosDet (
+    Id_Empresa      VarChar(10)   NOT NULL,
+    Pedido          VarChar(10)   NOT NULL,
+    Renglon         Int           NOT NULL,
+    Articulo        VarChar(20)   NOT NULL,
+    Pedida          Decimal(18,4) NOT NULL DEFAULT 0,
+    Costo           Decimal(18,4) NOT NULL DEFAULT 0,
+    ImpIva          Decimal(18,4) NOT NULL DEFAULT 0,
+    PRIMARY KEY (Pedido, Renglon)
+)
+GO
+
+-- Renglones de servicios (concepto libre) de un pedido sin inventario.
+CREATE TABLE PedidoServicios (
+    Id_Empresa      VarChar(10)   NOT NULL,
+    Pedido          VarChar(10)   NOT NULL,
+    Renglon         Int           NOT NULL,
+    Concepto        VarChar(250)  NOT NULL,
+    Id_Sucursal1    VarChar(10)   NULL,
+    Pedida          Decimal(18,4) NOT NULL DEFAULT 0,
+    Costo           Decimal(18,4) NOT NULL DEFAULT 0,
+    ImpIva          Decimal(18,4) NOT NULL DEFAULT 0,
+    Descto          Decimal(18,4) NOT NULL DEFAULT 0,
+    CostoNeto       Decimal(18,4) NOT NULL DEFAULT 0,
+    Recibida        Decimal(18,4) NOT NULL DEFAULT 0,
+    CantPendiente   Decimal(18,4) NOT NULL DEFAULT 0,
+    PRIMARY KEY (Pedido, Renglon)
+)
+GO
+
+-- Taller: pedidos de refacciones de un servicio (COTIZACION, TRASLADO, ACOND, TALLER, GARANTIA)
+-- sobre la recepción de una máquina de un cliente.
+CREATE TABLE Clientes (
+    Id_Cliente      VarChar(10)   NOT NULL PRIMARY KEY,
+    Nombre          VarChar(100)  NOT NULL
+)
+GO
+
+CREATE TABLE Empleados (
+    Id_Empleado     VarChar(10)   NOT NULL PRIMARY KEY,
+    Nombre          VarChar(60)   NOT NULL,
+    App             VarChar(60)   NULL,
+    Apm             VarChar(60)   NULL
+)
+GO
+
+CREATE TABLE TipoMaquinaria (
+    Id_TipoMaquinaria VarChar(10) NOT NULL PRIMARY KEY,
+    TipoMaquinaria  VarChar(60)   NOT NULL
+)
+GO
+
+CREATE TABLE Marcas (
+    Id_Marca        VarChar(10)   NOT NULL PRIMARY KEY,
+    Marca           VarChar(60)   NOT NULL
+)
+GO
+
+CREATE TABLE ModeloMaquinaria (
+    Id_Modelo       VarChar(10)   NOT NULL PRIMARY KEY,
+    Modelo          VarChar(60)   NOT NULL,
+    Id_TipoMaquinaria VarChar(10) NOT NULL
+)
+GO
+
+CREATE TABLE Maquinaria (
+    Id_Maquinaria   VarChar(10)   NOT NULL PRIMARY KEY,
+    Id_Marca        VarChar(10)   NOT NULL,
+    Id_Modelo       VarChar(10)   NOT NULL,
+    Id_Cliente      VarChar(10)   NOT NULL,
+    Serie           VarChar(30)   NULL
+)
+GO
+
+CREATE TABLE RecepcionMaquinaria (
+    Movimiento      VarChar(10)   NOT NULL PRIMARY KEY,
+    Id_Maquinaria   VarChar(10)   NOT NULL,
+    Id_Empleado     VarChar(10)   NULL
+)
+GO
+
+CREATE TABLE PedidosTaller (
+    Id_Empresa      VarChar(10)   NOT NULL,
+    Id_Sucursal     VarChar(10)   NOT NULL,
+    Pedido          VarChar(10)   NOT NULL PRIMARY KEY,
+    Fecha           DateTime      NOT NULL,
+    Tipo            VarChar(10)   NOT NULL,
+    Movimiento      VarChar(10)   NOT NULL,
+    GrupoGastos     VarChar(30)   NULL,
+    TotalCosto      Decimal(18,4) NOT NULL DEFAULT 0,
+    TotalPrecioVenta Decimal(18,4) NOT NULL DEFAULT 0
+)
+GO
+
+CREATE TABLE PedidosTallerDet (
+    Pedido          VarChar(10)   NOT NULL,
+    Renglon         Int           NOT NULL,
+    Articulo        VarChar(20)   NOT NULL,
+    Pedida          Decimal(18,4) NOT NULL DEFAULT 0,
+    Costo           Decimal(18,4) NOT NULL DEFAULT 0,
+    PrecioVenta     Decimal(18,4) NOT NULL DEFAULT 0,
+    ImpIvaCosto     Decimal(18,4) NOT NULL DEFAULT 0,
+    ImpIvaPrecioVenta Decimal(18,4) NOT NULL DEFAULT 0,
+    SubtotalCosto   Decimal(18,4) NOT NULL DEFAULT 0,
+    SubtotalPrecioVenta Decimal(18,4) NOT NULL DEFAULT 0,
+    PRIMARY KEY (Pedido, Renglon)
+)
+GO

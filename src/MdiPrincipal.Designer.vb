@@ -21,6 +21,7 @@ Partial Class MdiPrincipal
         Me.mnuCompras = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuAnalisisFacturas = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuClasificacionArtxMov = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuSolicitudes = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSalir = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuPrincipal.SuspendLayout()
         Me.SuspendLayout()
@@ -35,7 +36,7 @@ Partial Class MdiPrincipal
         '
         'mnuCompras
         '
-        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAnalisisFacturas, Me.mnuClasificacionArtxMov})
+        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAnalisisFacturas, Me.mnuClasificacionArtxMov, Me.mnuSolicitudes})
         Me.mnuCompras.Name = "mnuCompras"
         Me.mnuCompras.Text = "&Compras"
         '
@@ -48,6 +49,11 @@ Partial Class MdiPrincipal
         '
         Me.mnuClasificacionArtxMov.Name = "mnuClasificacionArtxMov"
         Me.mnuClasificacionArtxMov.Text = "Clasificación de artículos por movimiento"
+        '
+        'mnuSolicitudes
+        '
+        Me.mnuSolicitudes.Name = "mnuSolicitudes"
+        Me.mnuSolicitudes.Text = "Solicitudes de aumento de límite"
         '
         'mnuSalir
         '
@@ -76,5 +82,6 @@ Partial Class MdiPrincipal
     Friend WithEvents mnuCompras As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAnalisisFacturas As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuClasificacionArtxMov As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSolicitudes As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSalir As System.Windows.Forms.ToolStripMenuItem
 End Class

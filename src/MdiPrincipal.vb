@@ -22,6 +22,10 @@ Public Class MdiPrincipal
         AbrePantalla(FrmClasificacionArtxMov)
     End Sub
 
+    Private Sub mnuSolicitudes_Click(sender As Object, e As EventArgs) Handles mnuSolicitudes.Click
+        AbrePantalla(frmAbcSolicitudes)
+    End Sub
+
     Private Sub mnuSalir_Click(sender As Object, e As EventArgs) Handles mnuSalir.Click
         Me.Close()
     End Sub
