@@ -75,11 +75,17 @@ Public Class PruebasAbcSolicitudes
     Public Sub Termina()
         forma.Close()
         FormaPorOmision("MdiPrincipal").Close()
-        For Each tabla In {"PedidosDet", "PedidoServicios", "PedidosTallerDet", "PedidosTaller", "RecepcionMaquinaria", "Maquinaria",
-                           "ModeloMaquinaria", "Marcas", "TipoMaquinaria", "Empleados", "Clientes", "Articulos"}
-            Ejecuta("Delete From " & tabla)
+        For Each tabla In {"PedidosDet", "PedidoServicios", "PedidosTallerDet", "PedidosTaller", "Pedidos"}
+            Ejecuta("Delete From " & tabla & " Where Pedido Like '06000000%'")
         Next
-        Ejecuta("Delete From Pedidos Where Pedido Like '06000000%'")
+        Ejecuta("Delete From RecepcionMaquinaria Where Movimiento = 'SRV-001'")
+        Ejecuta("Delete From Maquinaria Where Id_Maquinaria = 'MAQ-1'")
+        Ejecuta("Delete From ModeloMaquinaria Where Id_Modelo = 'MOD-1'")
+        Ejecuta("Delete From Marcas Where Id_Marca = 'MAR-1'")
+        Ejecuta("Delete From TipoMaquinaria Where Id_TipoMaquinaria = 'TIP-1'")
+        Ejecuta("Delete From Empleados Where Id_Empleado = 'EMP-1'")
+        Ejecuta("Delete From Clientes Where Id_Cliente = 'CLI-1'")
+        Ejecuta("Delete From Articulos Where Articulo In ('ART-001', 'ART-002')")
         Ejecuta("Delete From Proveedores Where Proveedor = 'P-001'")
         Ejecuta("Delete From Gob_Usuarios Where Usuario In ('SUPCOMP', 'JEFESP')")
     End Sub
