@@ -22,6 +22,7 @@ Partial Class MdiPrincipal
         Me.mnuAutorizaciones = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuAnalisisFacturas = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuClasificacionArtxMov = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuSolicitudes = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSalir = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuPrincipal.SuspendLayout()
         Me.SuspendLayout()
@@ -36,7 +37,7 @@ Partial Class MdiPrincipal
         '
         'mnuCompras
         '
-        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAutorizaciones, Me.mnuAnalisisFacturas, Me.mnuClasificacionArtxMov})
+        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAutorizaciones, Me.mnuAnalisisFacturas, Me.mnuClasificacionArtxMov, Me.mnuSolicitudes})
         Me.mnuCompras.Name = "mnuCompras"
         Me.mnuCompras.Text = "&Compras"
         '
@@ -54,6 +55,11 @@ Partial Class MdiPrincipal
         '
         Me.mnuClasificacionArtxMov.Name = "mnuClasificacionArtxMov"
         Me.mnuClasificacionArtxMov.Text = "Clasificación de artículos por movimiento"
+        '
+        'mnuSolicitudes
+        '
+        Me.mnuSolicitudes.Name = "mnuSolicitudes"
+        Me.mnuSolicitudes.Text = "Solicitudes de aumento de límite"
         '
         'mnuSalir
         '
@@ -83,5 +89,6 @@ Partial Class MdiPrincipal
     Friend WithEvents mnuAutorizaciones As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAnalisisFacturas As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuClasificacionArtxMov As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSolicitudes As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSalir As System.Windows.Forms.ToolStripMenuItem
 End Class
