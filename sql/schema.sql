@@ -89,6 +89,8 @@ CREATE TABLE Pedidos (
     Total           Decimal(18,4) NOT NULL DEFAULT 0,
     RecArticulos    Decimal(18,4) NOT NULL DEFAULT 0,
     RecCantidad     Decimal(18,4) NOT NULL DEFAULT 0,
+    RecCosto        Decimal(18,4) NOT NULL DEFAULT 0,
+    RecNeto         Decimal(18,4) NOT NULL DEFAULT 0,
     Fum             DateTime      NULL
 )
 GO
@@ -130,5 +132,54 @@ CREATE TABLE ClasificacionArtxMov (
     ULT_FAC         VarChar(20)   NULL,
     FEC_FAC         VarChar(10)   NULL,
     PRIMARY KEY (Id_Empresa, ID_SUCURSAL, ARTICULO)
+)
+GO
+
+-- Renglones de servicio de un pedido sin inventario.
+CREATE TABLE PedidoServicios (
+    Id_Empresa      VarChar(10)   NOT NULL,
+    Pedido          VarChar(10)   NOT NULL,
+    Renglon         Int           NOT NULL,
+    Concepto        VarChar(100)  NOT NULL,
+    Id_Sucursal1    VarChar(10)   NULL,
+    Pedida          Decimal(18,4) NOT NULL DEFAULT 0,
+    Costo           Decimal(18,4) NOT NULL DEFAULT 0,
+    ImpIva          Decimal(18,4) NOT NULL DEFAULT 0,
+    Descto          Decimal(18,4) NOT NULL DEFAULT 0,
+    CostoNeto       Decimal(18,4) NOT NULL DEFAULT 0,
+    Recibida        Decimal(18,4) NOT NULL DEFAULT 0,
+    CantPendiente   Decimal(18,4) NOT NULL DEFAULT 0,
+    PRIMARY KEY (Pedido, Renglon)
+)
+GO
+
+-- Lo pedido y lo recibido de un pedido en cada sucursal.
+CREATE TABLE PedidosTienda (
+    Id_Empresa      VarChar(10)   NOT NULL,
+    Pedido          VarChar(10)   NOT NULL,
+    Id_Sucursal1    VarChar(10)   NOT NULL,
+    Pendiente       Decimal(18,4) NOT NULL DEFAULT 0,
+    Articulos       Decimal(18,4) NOT NULL DEFAULT 0,
+    Cantidad        Decimal(18,4) NOT NULL DEFAULT 0,
+    Costo           Decimal(18,4) NOT NULL DEFAULT 0,
+    Neto            Decimal(18,4) NOT NULL DEFAULT 0,
+    RecArticulos    Decimal(18,4) NOT NULL DEFAULT 0,
+    RecCantidad     Decimal(18,4) NOT NULL DEFAULT 0,
+    RecCosto        Decimal(18,4) NOT NULL DEFAULT 0,
+    RecNeto         Decimal(18,4) NOT NULL DEFAULT 0,
+    PRIMARY KEY (Pedido, Id_Sucursal1)
+)
+GO
+
+-- Cheques con que se pagó cada pedido.
+CREATE TABLE RelPedidoCheque (
+    Pedido          VarChar(10)   NOT NULL,
+    Cheque          VarChar(15)   NOT NULL
+)
+GO
+
+CREATE TABLE Clientes (
+    Id_Cliente      VarChar(10)   NOT NULL PRIMARY KEY,
+    Nombre          VarChar(100)  NOT NULL
 )
 GO

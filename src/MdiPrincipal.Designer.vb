@@ -19,6 +19,7 @@ Partial Class MdiPrincipal
     Private Sub InitializeComponent()
         Me.MenuPrincipal = New System.Windows.Forms.MenuStrip()
         Me.mnuCompras = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuPedidosSinInv = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuAnalisisFacturas = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuClasificacionArtxMov = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSalir = New System.Windows.Forms.ToolStripMenuItem()
@@ -35,9 +36,14 @@ Partial Class MdiPrincipal
         '
         'mnuCompras
         '
-        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAnalisisFacturas, Me.mnuClasificacionArtxMov})
+        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPedidosSinInv, Me.mnuAnalisisFacturas, Me.mnuClasificacionArtxMov})
         Me.mnuCompras.Name = "mnuCompras"
         Me.mnuCompras.Text = "&Compras"
+        '
+        'mnuPedidosSinInv
+        '
+        Me.mnuPedidosSinInv.Name = "mnuPedidosSinInv"
+        Me.mnuPedidosSinInv.Text = "Pedidos sin inventario"
         '
         'mnuAnalisisFacturas
         '
@@ -74,6 +80,7 @@ Partial Class MdiPrincipal
 
     Friend WithEvents MenuPrincipal As System.Windows.Forms.MenuStrip
     Friend WithEvents mnuCompras As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPedidosSinInv As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAnalisisFacturas As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuClasificacionArtxMov As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSalir As System.Windows.Forms.ToolStripMenuItem

@@ -14,6 +14,10 @@ Public Class MdiPrincipal
         pantalla.Activate()
     End Sub
 
+    Private Sub mnuPedidosSinInv_Click(sender As Object, e As EventArgs) Handles mnuPedidosSinInv.Click
+        AbrePantalla(frmPedidosSinInvTaldedex)
+    End Sub
+
     Private Sub mnuAnalisisFacturas_Click(sender As Object, e As EventArgs) Handles mnuAnalisisFacturas.Click
         AbrePantalla(FrmAnalisisMasivoFacturas)
     End Sub

@@ -126,7 +126,7 @@ Partial Public Class frmPedidosSinInvTaldedex
             ' Fecha holds a time, rows on the end day after midnight fall outside the range.
             Union1 = Union1 + " And Fecha >= '" + Format(DpFechaIni.Value, "yyyy/MM/dd") + "' "
             Union1 = Union1 + " And Fecha <= '" + Format(DpFechaFin.Value, "yyyy/MM/dd") + "' "
-            Condiciones = Condiciones + " and Pe.estatus<>'CAPTURA'"
+            Union1 = Union1 + " and Pe.estatus<>'CAPTURA'"
 
         End If
 
@@ -137,7 +137,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         Sql = "Select * from (" + Union1
 
         ' PARA INCLUIR PEDIDOS DE CAPTURA EN OTRO ROJO,
-        If Trim(UCase(CboEstatusConsulta.Text)) = "TODAS" Or Trim(UCase(CboEstatusConsulta.Text)) = "TODOS" Or Len(Trim(UCase(CboEstatusConsulta.Text))) >= 1 Then
+        If TxtFiltro.Text.Trim.Length = 0 And (Trim(UCase(CboEstatusConsulta.Text)) = "TODAS" Or Trim(UCase(CboEstatusConsulta.Text)) = "TODOS" Or Len(Trim(UCase(CboEstatusConsulta.Text))) >= 1) Then
             ' Both halves of the UNION ALL use the same @ names, and each parameter is added to
             ' ParametrosSql only once; SQL Server lets one parameter be referenced more than once
             ' in a batch.
@@ -278,7 +278,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         Barra.Value = Barra.Maximum
         ' The totals row is always added, even when no rows were read. In that case every total is
         ' 0.00.
-        Grid.Rows.Add("", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ".")
+        Grid.Rows.Add("", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "")
         Grid.Rows(Grid.Rows.Count - 1).Cells("ColCantidad").Value = FormatNumber(TotalCantidad, 2)
         Grid.Rows(Grid.Rows.Count - 1).Cells("ColImpuestos").Value = FormatNumber(TotalImpuestos, 2)
         Grid.Rows(Grid.Rows.Count - 1).Cells("ColSubtotal").Value = FormatNumber(TotalSubtotal, 2)

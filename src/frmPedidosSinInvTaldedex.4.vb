@@ -320,13 +320,15 @@ Error_Reporte:
         Dim Sql As String
         Dim rstReporte As SqlClient.SqlDataReader
 
+        Dim Parametros As New List(Of SqlClient.SqlParameter)
         Sql = ""
-        Sql = EstableceSqlReporte()
+        Sql = EstableceSqlReporte(Parametros)
         GeneraReportePedidosSinInventariar = False
 
         Dim cmd As New SqlClient.SqlCommand
 
         cmd = New SqlClient.SqlCommand(Sql, Conexiones.Glb_cnnServer)
+        cmd.Parameters.AddRange(Parametros.ToArray)
 
         'Se ejecuta la consulta
         rstReporte = cmd.ExecuteReader()

@@ -81,7 +81,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         End If
     End Sub
 
-    Private Sub TxtConcepto_GotFocus(sender As Object, e As System.EventArgs)
+    Private Sub TxtConcepto_GotFocus(sender As Object, e As System.EventArgs) Handles TxtConcepto.GotFocus
         Call pubResalta(TxtConcepto)
     End Sub
 

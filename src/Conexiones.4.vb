@@ -1,0 +1,68 @@
+Imports System.Data.SqlClient
+
+Partial Module Conexiones
+
+    ''' Borra el pedido de la empresa y sucursal con sus renglones y sus sucursales; el elemento 0
+    ''' del resultado es 0 cuando lo borró, 1 si no lo encontró.
+    Public Function PRO_SP_EliminaPedidosCompras(ByVal empresa As String, ByVal sucursal As String, ByVal pedido As String) As Object()
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Delete From Pedidos Where Id_Empresa = @IdEmpresa And Id_Sucursal = @IdSucursal And Pedido = @Pedido", cnn)
+            cmd.Parameters.AddWithValue("@IdEmpresa", empresa)
+            cmd.Parameters.AddWithValue("@IdSucursal", sucursal)
+            cmd.Parameters.AddWithValue("@Pedido", pedido)
+            If cmd.ExecuteNonQuery() = 0 Then Return New Object() {1}
+            For Each tabla In {"PedidoServicios", "PedidosTienda"}
+                cmd.CommandText = "Delete From " & tabla & " Where Id_Empresa = @IdEmpresa And Pedido = @Pedido"
+                cmd.ExecuteNonQuery()
+            Next
+        End Using
+        Return New Object() {0}
+    End Function
+
+    ''' Un valor del pedido: "AUTORIZADO" (el que la lista muestra como Autorizado), "ESTATUS" o
+    ''' "ESTATUSIMP"; "" si el pedido no existe.
+    Public Function DameValorPedido(ByVal pedido As String, ByVal valor As String) As String
+        Dim columna As String = "EstatusImp"
+        If UCase(valor) = "AUTORIZADO" Then columna = "TempAutorizado"
+        If UCase(valor) = "ESTATUS" Then columna = "Estatus"
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Select Coalesce(" & columna & ", '') From Pedidos Where Id_Empresa = @IdEmpresa And Pedido = @Pedido", cnn)
+            cmd.Parameters.AddWithValue("@IdEmpresa", Glb_Id_Empresa)
+            cmd.Parameters.AddWithValue("@Pedido", pedido)
+            Return Trim(If(cmd.ExecuteScalar(), "").ToString())
+        End Using
+    End Function
+
+    ''' Nombre del cliente ("" si no existe).
+    Public Function TraeCliente(ByVal cliente As String) As String
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Select Nombre From Clientes Where Id_Cliente = @IdCliente", cnn)
+            cmd.Parameters.AddWithValue("@IdCliente", cliente)
+            Return Trim(If(cmd.ExecuteScalar(), "").ToString())
+        End Using
+    End Function
+
+    ' Impresión y solicitud de autorización del pedido sin inventario: llegan con su propio issue;
+    ' aquí solo lo que la pantalla necesita para compilar.
+
+    Public Sub DatosEmpresa(ByVal empresa As String)
+        Throw New NotImplementedException()
+    End Sub
+
+    Public Function DameFechaPedido(ByVal pedido As String) As Date
+        Throw New NotImplementedException()
+    End Function
+
+    Public Function ActualizaEstatusImpresionPedido(ByVal pedido As String) As Boolean
+        Throw New NotImplementedException()
+    End Function
+
+    Public Function DameAsuntoAutorizacionCompras(ByVal idAutorizacion As String) As String
+        Throw New NotImplementedException()
+    End Function
+
+    Public Function ExisteComSolicitudAutorizacion(ByVal pedido As String, ByVal tabla As String, ByVal tipo As String) As Boolean
+        Throw New NotImplementedException()
+    End Function
+
+End Module
