@@ -323,3 +323,28 @@ CREATE TABLE PedidosTallerDet (
     PRIMARY KEY (Pedido, Renglon)
 )
 GO
+
+-- Lo pedido y lo recibido de un pedido en cada sucursal.
+CREATE TABLE PedidosTienda (
+    Id_Empresa      VarChar(10)   NOT NULL,
+    Pedido          VarChar(10)   NOT NULL,
+    Id_Sucursal1    VarChar(10)   NOT NULL,
+    Pendiente       Decimal(18,4) NOT NULL DEFAULT 0,
+    Articulos       Decimal(18,4) NOT NULL DEFAULT 0,
+    Cantidad        Decimal(18,4) NOT NULL DEFAULT 0,
+    Costo           Decimal(18,4) NOT NULL DEFAULT 0,
+    Neto            Decimal(18,4) NOT NULL DEFAULT 0,
+    RecArticulos    Decimal(18,4) NOT NULL DEFAULT 0,
+    RecCantidad     Decimal(18,4) NOT NULL DEFAULT 0,
+    RecCosto        Decimal(18,4) NOT NULL DEFAULT 0,
+    RecNeto         Decimal(18,4) NOT NULL DEFAULT 0,
+    PRIMARY KEY (Pedido, Id_Sucursal1)
+)
+GO
+
+-- Cheques con que se pagó cada pedido.
+CREATE TABLE RelPedidoCheque (
+    Pedido          VarChar(10)   NOT NULL,
+    Cheque          VarChar(15)   NOT NULL
+)
+GO

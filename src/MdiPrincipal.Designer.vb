@@ -19,6 +19,7 @@ Partial Class MdiPrincipal
     Private Sub InitializeComponent()
         Me.MenuPrincipal = New System.Windows.Forms.MenuStrip()
         Me.mnuCompras = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuPedidosSinInv = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuAutorizaciones = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuAnalisisFacturas = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuClasificacionArtxMov = New System.Windows.Forms.ToolStripMenuItem()
@@ -37,7 +38,7 @@ Partial Class MdiPrincipal
         '
         'mnuCompras
         '
-        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAutorizaciones, Me.mnuAnalisisFacturas, Me.mnuClasificacionArtxMov, Me.mnuSolicitudes})
+        Me.mnuCompras.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPedidosSinInv, Me.mnuAutorizaciones, Me.mnuAnalisisFacturas, Me.mnuClasificacionArtxMov, Me.mnuSolicitudes})
         Me.mnuCompras.Name = "mnuCompras"
         Me.mnuCompras.Text = "&Compras"
         '
@@ -45,6 +46,11 @@ Partial Class MdiPrincipal
         '
         Me.mnuAutorizaciones.Name = "mnuAutorizaciones"
         Me.mnuAutorizaciones.Text = "Autorizaciones"
+        '
+        'mnuPedidosSinInv
+        '
+        Me.mnuPedidosSinInv.Name = "mnuPedidosSinInv"
+        Me.mnuPedidosSinInv.Text = "Pedidos sin inventario"
         '
         'mnuAnalisisFacturas
         '
@@ -86,6 +92,7 @@ Partial Class MdiPrincipal
 
     Friend WithEvents MenuPrincipal As System.Windows.Forms.MenuStrip
     Friend WithEvents mnuCompras As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPedidosSinInv As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAutorizaciones As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAnalisisFacturas As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuClasificacionArtxMov As System.Windows.Forms.ToolStripMenuItem
