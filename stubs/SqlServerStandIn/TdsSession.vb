@@ -208,6 +208,13 @@ Public Class TdsSession
                     pos += 2 + len
                 End If
                 p.Type = NpgsqlDbType.Unknown ' PostgreSQL takes it as text, citext, a date or a number, as the query needs
+            Case &H63, &H23 ' NTEXT, TEXT: SqlClient sends the text of sp_executesql this way past 4000 characters
+                Dim enc = If(type = &H63, Encoding.Unicode, Encoding.GetEncoding(28591))
+                pos += 4 + 5
+                Dim len = BitConverter.ToInt32(m, pos)
+                pos += 4
+                If len >= 0 Then p.Value = enc.GetString(m, pos, len) : pos += len
+                p.Type = NpgsqlDbType.Unknown
             Case Else
                 Throw New NotSupportedException(String.Format("El sustituto de SQL Server no lee parámetros de tipo TDS 0x{0:X2}.", type))
         End Select
