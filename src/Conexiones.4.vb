@@ -42,20 +42,43 @@ Partial Module Conexiones
         End Using
     End Function
 
-    ' Impresión y solicitud de autorización del pedido sin inventario: llegan con su propio issue;
-    ' aquí solo lo que la pantalla necesita para compilar.
-
+    ''' Deja los datos de la empresa en los valores globales que usan los reportes.
     Public Sub DatosEmpresa(ByVal empresa As String)
-        Throw New NotImplementedException()
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Select Nombre, Domicilio, CiudadEdoPais, Rfc, Telefono From Empresas Where Id_Empresa = @IdEmpresa", cnn)
+            cmd.Parameters.AddWithValue("@IdEmpresa", empresa)
+            Using lector = cmd.ExecuteReader()
+                If lector.Read() Then
+                    GLb_NombreEmpresa = lector("Nombre").ToString()
+                    Glb_DomicilioEmpresa = lector("Domicilio").ToString()
+                    Glb_CiudadEdoPaisEmpresa = lector("CiudadEdoPais").ToString()
+                    Glb_Rfc_Empresa = lector("Rfc").ToString()
+                    Glb_TelefonoEmpresa = lector("Telefono").ToString()
+                End If
+            End Using
+        End Using
     End Sub
 
+    ''' La fecha del pedido.
     Public Function DameFechaPedido(ByVal pedido As String) As Date
-        Throw New NotImplementedException()
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Select Fecha From Pedidos Where Pedido = @Pedido", cnn)
+            cmd.Parameters.AddWithValue("@Pedido", pedido)
+            Return CDate(cmd.ExecuteScalar())
+        End Using
     End Function
 
+    ''' Marca el pedido como impreso (EstatusImp = SI); True cuando lo marcó.
     Public Function ActualizaEstatusImpresionPedido(ByVal pedido As String) As Boolean
-        Throw New NotImplementedException()
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Update Pedidos Set EstatusImp = 'SI' Where Pedido = @Pedido", cnn)
+            cmd.Parameters.AddWithValue("@Pedido", pedido)
+            Return cmd.ExecuteNonQuery() > 0
+        End Using
     End Function
+
+    ' La solicitud de autorización del pedido sin inventario llega con su propio issue (8); aquí
+    ' solo lo que la pantalla necesita para compilar.
 
     Public Function DameAsuntoAutorizacionCompras(ByVal idAutorizacion As String) As String
         Throw New NotImplementedException()
