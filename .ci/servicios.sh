@@ -28,13 +28,12 @@ detiene_servicios() {
     if [ "$pg_arrancado" = yes ]; then pg_ctlcluster 15 main stop; fi
 }
 trap detiene_servicios EXIT
-for _ in $(seq 60); do
-    grep -q listening /tmp/cyledor-sqlserver.log && break
-    kill -0 "$sustituto" 2>/dev/null || { cat /tmp/cyledor-sqlserver.log; exit 1; }
-    sleep 1
-done
-for _ in $(seq 60); do
-    grep -q listening /tmp/cyledor-correo.log && break
-    kill -0 "$correo" 2>/dev/null || { cat /tmp/cyledor-correo.log; exit 1; }
-    sleep 1
-done
+espera() {  # espera a que el proceso $2 escriba "listening" en su bitácora $1
+    for _ in $(seq 60); do
+        grep -q listening "$1" && return 0
+        kill -0 "$2" 2>/dev/null || { cat "$1"; exit 1; }
+        sleep 1
+    done
+}
+espera /tmp/cyledor-sqlserver.log "$sustituto"
+espera /tmp/cyledor-correo.log "$correo"

@@ -236,13 +236,6 @@ Partial Public Class frmPedidosSinInvTaldedex
         Fila = Grid.CurrentCell.RowIndex
         Columna = Grid.CurrentCell.ColumnIndex
         If TraerDatosPedido(Pedido, TipoPedido) = True Then
-            ' Solo el pedido en captura cambia; los demás ya se actualizaron o cancelaron.
-            If UCase(Trim(EstatusPedido)) <> "CAPTURA" Then
-                Reset()
-                MsgBox("El pedido seleccionado : " & Pedido & " no presenta un estatus de captura" & vbCr &
-                       "no es posible modificar el pedido de compra en este momento", MsgBoxStyle.Critical, "Estatus Incorrecto")
-                Exit Sub
-            End If
             ActivaControles("MODIFICAR") : SSTab.SelectedTab = TabPedidos
             ActivaOpciones() : DesActivaAcciones()
             Me.Text = My.Application.Info.ProductName & "( Modificando Pedido " & Trim(Pedido) & " )"

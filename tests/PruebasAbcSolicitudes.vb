@@ -62,12 +62,7 @@ Public Class PruebasAbcSolicitudes
         Ejecuta("Insert Into PedidosTallerDet (Pedido, Renglon, Articulo, Pedida, Costo, PrecioVenta, ImpIvaCosto, ImpIvaPrecioVenta, SubtotalCosto, SubtotalPrecioVenta) " &
                 "Values (@p0, 1, 'ART-002', 5, 100, 140, 16, 22.4, 500, 700)", Taller)
 
-        Dim principal = FormaPorOmision("MdiPrincipal")
-        principal.Show()
-        Procesa()
-        Campo(Of ToolStripMenuItem)(principal, "mnuSolicitudes").PerformClick()
-        Procesa()
-        forma = principal.MdiChildren.OfType(Of cyleDor.frmAbcSolicitudes)().Single()
+        forma = AbreDesdeMenu(Of cyleDor.frmAbcSolicitudes)("mnuSolicitudes")
     End Sub
 
     ''' Los renglones de TareasAumentosLimites se quedan: NumAumento cuenta desde el mayor escrito.

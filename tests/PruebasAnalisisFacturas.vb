@@ -55,12 +55,7 @@ Public Class PruebasAnalisisFacturas
             End Using
         End Using
 
-        Dim principal = FormaPorOmision("MdiPrincipal")
-        principal.Show()
-        Procesa()
-        Campo(Of ToolStripMenuItem)(principal, "mnuAnalisisFacturas").PerformClick()
-        Procesa()
-        forma = principal.MdiChildren.OfType(Of cyleDor.FrmAnalisisMasivoFacturas)().Single()
+        forma = AbreDesdeMenu(Of cyleDor.FrmAnalisisMasivoFacturas)("mnuAnalisisFacturas")
     End Sub
 
     <OneTimeTearDown>

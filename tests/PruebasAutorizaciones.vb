@@ -32,12 +32,7 @@ Public Class PruebasAutorizaciones
         Ejecuta(solicitud, "AUT0000001", Date.Today, idJuan, idOtro, "PENDIENTE")
         Ejecuta(solicitud, "AUT0000005", Date.Today, idJuan, 1, "PENDIENTE")
 
-        Dim principal = FormaPorOmision("MdiPrincipal")
-        principal.Show()
-        Procesa()
-        Campo(Of ToolStripMenuItem)(principal, "mnuAutorizaciones").PerformClick()
-        Procesa()
-        forma = principal.MdiChildren.OfType(Of cyleDor.frmAutorizaciones)().Single()
+        forma = AbreDesdeMenu(Of cyleDor.frmAutorizaciones)("mnuAutorizaciones")
     End Sub
 
     <TearDown>

@@ -18,12 +18,7 @@ Public Class PruebasClasificacionArtxMov
         Ejecuta(sql, "01", "A-200", "c3", "04", "SIN MOVIMIENTO", "TUERCA", 0D, 0.8D)
         Ejecuta(sql, "02", "A-100", "C5", "05", "OBSOLETO", "TORNILLO", 3D, 1.3D)
 
-        Dim principal = FormaPorOmision("MdiPrincipal")
-        principal.Show()
-        Procesa()
-        Campo(Of ToolStripMenuItem)(principal, "mnuClasificacionArtxMov").PerformClick()
-        Procesa()
-        forma = principal.MdiChildren.OfType(Of cyleDor.FrmClasificacionArtxMov)().Single()
+        forma = AbreDesdeMenu(Of cyleDor.FrmClasificacionArtxMov)("mnuClasificacionArtxMov")
     End Sub
 
     <OneTimeTearDown>

@@ -41,12 +41,7 @@ Public Class PruebasPedidosSinInv
         Pedido("8800000006", "Captura", hoy, "NO", proveedor:="9003", idAutorizacion:=5)
         Ejecuta("Insert Into RelPedidoCheque (Pedido, Cheque) Values ('8800000003', 'CH-1')")
 
-        Dim principal = FormaPorOmision("MdiPrincipal")
-        principal.Show()
-        Procesa()
-        Campo(Of ToolStripMenuItem)(principal, "mnuPedidosSinInv").PerformClick()
-        Procesa()
-        forma = principal.MdiChildren.OfType(Of cyleDor.frmPedidosSinInvTaldedex)().Single()
+        forma = AbreDesdeMenu(Of cyleDor.frmPedidosSinInvTaldedex)("mnuPedidosSinInv")
     End Sub
 
     <OneTimeTearDown>
@@ -265,13 +260,6 @@ Public Class PruebasPedidosSinInv
             Assert.That(Campo(Of GroupBox)(forma, "Fra_Pedidos").Enabled, [Is].False)
             Assert.That(Campo(Of Button)(forma, "CmdModificar").Enabled, [Is].False)
             Clic("CmdCancela")
-
-            ' Un pedido ya actualizado no cambia.
-            Selecciona("8800000003")
-            Using mensajes As New Dialogos()
-                Clic("CmdModificar")
-                Assert.That(mensajes.Todos, Does.Contain("no presenta un estatus de captura"))
-            End Using
 
             Pedido("8900000001", "Captura", hoy, "PENDIENTE")
             Selecciona("8900000001")

@@ -35,6 +35,16 @@ Public Module Utilerias
         Return CType(formas.GetType().GetProperty(nombre, Todo).GetValue(formas), Form)
     End Function
 
+    ''' Muestra la ventana principal y abre la pantalla con su opción del menú, como el usuario.
+    Public Function AbreDesdeMenu(Of T As Form)(ByVal opcion As String) As T
+        Dim principal = FormaPorOmision("MdiPrincipal")
+        principal.Show()
+        Procesa()
+        Campo(Of ToolStripMenuItem)(principal, opcion).PerformClick()
+        Procesa()
+        Return principal.MdiChildren.OfType(Of T)().Single()
+    End Function
+
     ''' Deja correr los mensajes pendientes de la interfaz.
     Public Sub Procesa()
         For i = 1 To 5
@@ -140,23 +150,21 @@ Public Module BaseDeDatos
 
     ''' Ejecuta la instrucción con los valores como @p0, @p1, ...; devuelve los renglones tocados.
     Public Function Ejecuta(ByVal sql As String, ParamArray valores() As Object) As Integer
-        Using cnn = cyleDor.Conexiones.Glb_cnnServer()
-            Dim cmd As New SqlClient.SqlCommand(sql, cnn)
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            Return cmd.ExecuteNonQuery()
-        End Using
+        Return Comando(sql, valores, Function(cmd) cmd.ExecuteNonQuery())
     End Function
 
     ''' El primer valor de la consulta.
     Public Function Valor(ByVal sql As String, ParamArray valores() As Object) As Object
+        Return Comando(sql, valores, Function(cmd) cmd.ExecuteScalar())
+    End Function
+
+    Private Function Comando(Of T)(ByVal sql As String, ByVal valores() As Object, ByVal ejecuta As Func(Of SqlClient.SqlCommand, T)) As T
         Using cnn = cyleDor.Conexiones.Glb_cnnServer()
             Dim cmd As New SqlClient.SqlCommand(sql, cnn)
             For i = 0 To valores.Length - 1
                 cmd.Parameters.AddWithValue("@p" & i, valores(i))
             Next
-            Return cmd.ExecuteScalar()
+            Return ejecuta(cmd)
         End Using
     End Function
 
