@@ -159,7 +159,8 @@ CREATE TABLE PedidoServicios (
 GO
 
 -- Solicitudes de autorización de pedidos. Autorizado: PENDIENTE, AUTORIZADO, RECHAZADO;
--- id_autoriza: el usuario (Gob_Usuarios.ID) que la autoriza; Autoriza, su nombre.
+-- id_autoriza: el usuario (Gob_Usuarios.ID) que la autoriza; Autoriza, su nombre. Tabla y
+-- TipoAutorizacion dicen qué se pide (p. ej. Pedidos / ACTUALIZAR); Concepto es su asunto.
 CREATE TABLE comhistorialAutorizaciones (
     id_autorizacion    Int Identity(1,1) NOT NULL PRIMARY KEY,
     id_empresa         VarChar(10)   NOT NULL,
@@ -171,7 +172,14 @@ CREATE TABLE comhistorialAutorizaciones (
     Autoriza           VarChar(60)   NULL,
     Autorizado         VarChar(10)   NOT NULL DEFAULT 'PENDIENTE',
     EstatusAutorizacion VarChar(10)  NOT NULL DEFAULT 'ACTIVA',
-    FechaAutorizacion  DateTime      NULL
+    FechaAutorizacion  DateTime      NULL,
+    TipoAutorizacion   VarChar(20)   NULL,
+    Tabla              VarChar(30)   NULL,
+    Documento          VarChar(20)   NULL,
+    Id_Proveedor       VarChar(10)   NULL,
+    Total              VarChar(20)   NULL,
+    DeptoAutoriza      VarChar(30)   NULL,
+    Concepto           VarChar(250)  NULL
 )
 GO
 
@@ -346,5 +354,50 @@ GO
 CREATE TABLE RelPedidoCheque (
     Pedido          VarChar(10)   NOT NULL,
     Cheque          VarChar(15)   NOT NULL
+)
+GO
+
+-- Tablas de los reportes de pedidos sin inventario: detallado (GeneraReportePedidosSinInventariar)
+-- y resumido (GeneraReportePedidosResumido). Llevan los textos tal como se imprimen.
+CREATE TABLE RptPedidosSinInvViajes (
+    id_Empresa      VarChar(10)   NULL,
+    id_Sucursal     VarChar(10)   NULL,
+    LimiteCompras   VarChar(30)   NULL,
+    Pedido          VarChar(10)   NULL,
+    Fecha           VarChar(10)   NULL,
+    Solicita        VarChar(60)   NULL,
+    Proveedor       VarChar(10)   NULL,
+    NomProveedor    VarChar(100)  NULL,
+    CentroGastos    VarChar(30)   NULL,
+    Observ1         VarChar(250)  NULL,
+    Observ2         VarChar(250)  NULL,
+    Concepto        VarChar(250)  NULL,
+    Pedida          VarChar(20)   NULL,
+    Costo           VarChar(20)   NULL,
+    ImpIva          VarChar(20)   NULL,
+    SubTotalArt     VarChar(20)   NULL,
+    ImpIvaTotal     VarChar(20)   NULL,
+    SubTotal        VarChar(20)   NULL,
+    Total           VarChar(20)   NULL
+)
+GO
+
+CREATE TABLE rpt_RepPedidosConInv (
+    id_Empresa      VarChar(10)   NULL,
+    id_Sucursal     VarChar(10)   NULL,
+    LimiteCompras   VarChar(30)   NULL,
+    Fecha           VarChar(10)   NULL,
+    Pedido          VarChar(10)   NULL,
+    Estatus         VarChar(10)   NULL,
+    Depto           VarChar(30)   NULL,
+    CentroGastos    VarChar(30)   NULL,
+    Proveedor       VarChar(10)   NULL,
+    NomProveedor    VarChar(100)  NULL,
+    Observ1         VarChar(250)  NULL,
+    Observ2         VarChar(250)  NULL,
+    Cantidad        VarChar(20)   NULL,
+    ImpIva          VarChar(20)   NULL,
+    SubTotal        VarChar(20)   NULL,
+    Total           VarChar(20)   NULL
 )
 GO

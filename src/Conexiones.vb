@@ -401,15 +401,21 @@ Public Module Conexiones
         End Using
     End Function
 
-    ' La solicitud de autorización del pedido sin inventario llega con su propio issue (8); aquí
-    ' solo lo que la pantalla necesita para compilar.
-
+    ''' El asunto (concepto) de la solicitud de autorización.
     Public Function DameAsuntoAutorizacionCompras(ByVal idAutorizacion As String) As String
-        Throw New NotImplementedException()
+        Return Trim(If(ValorDe("Select Concepto From comhistorialAutorizaciones Where id_autorizacion = @Valor", CInt(idAutorizacion)), "").ToString())
     End Function
 
+    ''' True cuando el pedido ya tiene una solicitud pendiente y activa de esa tabla y tipo.
     Public Function ExisteComSolicitudAutorizacion(ByVal pedido As String, ByVal tabla As String, ByVal tipo As String) As Boolean
-        Throw New NotImplementedException()
+        Using cnn = Glb_cnnServer()
+            Dim cmd As New SqlCommand("Select Count(*) From comhistorialAutorizaciones Where Pedido = @Pedido And Tabla = @Tabla " &
+                                      "And TipoAutorizacion = @Tipo And Autorizado = 'PENDIENTE' And EstatusAutorizacion = 'ACTIVA'", cnn)
+            cmd.Parameters.AddWithValue("@Pedido", pedido)
+            cmd.Parameters.AddWithValue("@Tabla", tabla)
+            cmd.Parameters.AddWithValue("@Tipo", tipo)
+            Return CInt(cmd.ExecuteScalar()) > 0
+        End Using
     End Function
 
 End Module

@@ -319,6 +319,7 @@ Error_Reporte:
         On Error GoTo Error_Reporte
         Dim Sql As String
         Dim rstReporte As SqlClient.SqlDataReader
+        Dim cnnInserta As SqlClient.SqlConnection
 
         Dim Parametros As New List(Of SqlClient.SqlParameter)
         Sql = ""
@@ -379,6 +380,9 @@ Error_Reporte:
                 Sql = Sql & "'" & FormatNumber(rstReporte("ImpIvaTotal"), 2) & "',  "
                 Sql = Sql & "'" & FormatNumber(rstReporte("SubTotal"), 2) & "',     "
                 Sql = Sql & "'" & FormatNumber(rstReporte("Total"), 2) & "')        "
+                cnnInserta = Conexiones.Glb_cnnServer()
+                Call New SqlClient.SqlCommand(Sql, cnnInserta).ExecuteNonQuery()
+                cnnInserta.Close()
 
             End While
 

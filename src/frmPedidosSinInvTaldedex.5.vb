@@ -100,6 +100,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         Dim cmd2 As New SqlClient.SqlCommand(sSql, Glb_cnnServer)
         cmd2.Parameters.AddRange(Parametros.ToArray)
         Dim reader2 As SqlClient.SqlDataReader
+        Dim cnnInserta As SqlClient.SqlConnection
         reader2 = cmd2.ExecuteReader
         Cursor = Cursors.WaitCursor
         If reader2.HasRows Then
@@ -145,6 +146,9 @@ Partial Public Class frmPedidosSinInvTaldedex
                 ' The Total column takes the query's Importe, which is cost plus VAT. For example,
                 ' cost 100 and VAT 16 give 116.
                 sSql = sSql & "'" & FormatNumber(reader2.Item("Importe"), 2) & "') "
+                cnnInserta = Glb_cnnServer()
+                Call New SqlClient.SqlCommand(sSql, cnnInserta).ExecuteNonQuery()
+                cnnInserta.Close()
             Loop
             GeneraReportePedidosResumido = True
         End If
@@ -202,6 +206,9 @@ salir:
         sSql = sSql & " P.cantidad,           "
         sSql = sSql & " P.costo As SubTotal,  "
         sSql = sSql & " P.impiva,             "
+        ' El reporte detallado (GeneraReportePedidosSinInventariar) también lee estas columnas.
+        sSql = sSql & " P.Solicita, P.Observ1 As Concepto, P.Cantidad As Pedida, P.Costo, P.Neto As SubTotalArt, "
+        sSql = sSql & " P.Impuestos As ImpIvaTotal, P.Total, "
         sSql = sSql & " (P.costo+P.impiva) As Importe         "
         sSql = sSql & " From Pedidos P,                       "
         ' These are inner joins, so an order with no PedidosTienda row or no matching supplier is

@@ -263,4 +263,21 @@ Partial Public Class frmPedidosSinInvTaldedex
         RellenaGrid()
     End Sub
 
+    Private Sub BtnReporteDetallado_Click(sender As System.Object, e As System.EventArgs) Handles BtnReporteDetallado.Click
+        If MsgBox("Deseas Generar El Reporte Detallado de los Pedidos de Compras Con los Parametros Seleccionados", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Generar Reporte de Pedidos De Compras") = MsgBoxResult.Yes Then
+            If GeneraReportePedidosSinInventariar() Then
+                Dim TForm As New FrmReporte
+                NombreReporteCrystal = "rptPedidosSinInvViajes.rpt"
+                TForm.Text = "Reporte de Pedidos Sin Inventario Detallado"
+                Reporte.Load(GlbRutaAccesoReportes & NombreReporteCrystal)
+                Reporte.DataDefinition.FormulaFields.Item("Titulo").Text = "'Reporte Detallado de Pedidos de Compras Sin Inventariar'"
+                Reporte.DataDefinition.FormulaFields.Item("Periodo").Text = "'Periodo Del : " & Format(DpFechaIni.Value, "dd/MM/yyyy") & " Al " & Format(DpFechaFin.Value, "dd/MM/yyyy") & "'"
+                Reporte.Refresh()
+                TForm.Visor.ReportSource = Reporte
+                TForm.WindowState = FormWindowState.Maximized
+                TForm.Show()
+            End If
+        End If
+    End Sub
+
 End Class

@@ -1,9 +1,10 @@
 ''' <summary>
 ''' Pedidos sin inventario, abiertos desde el menú de la ventana principal: la lista y sus filtros,
-''' alta, consulta, cambio del encabezado, cancelación y actualización de pedidos.
+''' alta, consulta, cambio del encabezado, cancelación y actualización de pedidos (renglones,
+''' autorización, impresión y reportes en PruebasPedidosSinInv.2.vb).
 ''' </summary>
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
-Public Class PruebasPedidosSinInv
+Partial Public Class PruebasPedidosSinInv
 
     Private forma As cyleDor.frmPedidosSinInvTaldedex
     Private idCompra2 As Integer
@@ -71,10 +72,12 @@ Public Class PruebasPedidosSinInv
         Campo(Of DateTimePicker)(forma, "DpFechaFin").Value = hoy
     End Sub
 
-    ''' Quita los pedidos que escribió la prueba (8900000001...) y el que dio de alta.
+    ''' Quita los pedidos que escribió la prueba (8900000001...), lo que cuelga de ellos y el que dio de alta.
     <TearDown>
     Public Sub BorraPedidosDeLaPrueba()
-        Ejecuta("Delete From PedidoServicios Where Pedido Like '89%'")
+        For Each tabla In {"PedidoServicios", "PedidosTienda", "comhistorialAutorizaciones", "rpt_RepPedidosConInv", "RptPedidosSinInvViajes"}
+            Ejecuta("Delete From " & tabla & " Where Pedido Like '89%'")
+        Next
         Ejecuta("Delete From Pedidos Where Pedido Like '89%' Or Observ1 = 'PEDIDO NUEVO'")
     End Sub
 
