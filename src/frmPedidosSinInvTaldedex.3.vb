@@ -255,8 +255,9 @@ e_Rellena:
         Sucursal = Trim(Grid.Rows(Grid.CurrentCell.RowIndex).Cells("ColSucursal").Value.ToString)
         Fila = Grid.CurrentCell.RowIndex
         Columna = Grid.CurrentCell.ColumnIndex
-        ' These status comparisons ignore case and surrounding spaces. EstatusPedido is not read
-        ' from the selected row in this handler.
+        ' These status comparisons ignore case and surrounding spaces; the status is the selected
+        ' order's own.
+        EstatusPedido = DameValorPedido(Pedido, "ESTATUS")
         If EstatusPedido.Trim.ToUpper = "CANCELADO" Then
             MsgBox("El Pedido  : " & Pedido & " ya ha sido cancelado anteriormente", MsgBoxStyle.Information, "Cancelacion de Pedido")
             Exit Sub

@@ -24,8 +24,6 @@ Partial Public Class frmPedidosSinInvTaldedex
         DpFechaIni.Value = DateSerial(Year(Date.Today), Month(Date.Today), 1)
         DpFechaFin.Value = Date.Today
         dtTempPedidosSinInv = New dsReportest.dtPedidosSinInvTaldedexDataTable
-        ' CmdCancelar lee EstatusPedido antes de que se cargue pedido alguno.
-        EstatusPedido = ""
         Reset()
         DesActivaControles()
         DesActivaOpciones()
@@ -40,6 +38,8 @@ Partial Public Class frmPedidosSinInvTaldedex
     ''' </summary>
     Private Sub Reset()
         For Each Control As Control In Fra_Pedidos.Controls.Cast(Of Control).Concat(GroupBox1.Controls.Cast(Of Control))
+            ' Bajo Mono, Text = "" deja elegido el renglón del combo: se quita la selección antes.
+            If TypeOf Control Is ComboBox Then DirectCast(Control, ComboBox).SelectedIndex = -1
             If TypeOf Control Is TextBox OrElse TypeOf Control Is ComboBox Then Control.Text = ""
         Next
         CmbMoneda.SelectedIndex = 0
@@ -150,7 +150,8 @@ Partial Public Class frmPedidosSinInvTaldedex
 
     ''' <summary>
     ''' Guarda según AccionPedidosSinInv: 1 el pedido nuevo (en Captura, con el número de 10
-    ''' dígitos que sigue), 2 los cambios al encabezado, 5 la cancelación del pedido elegido.
+    ''' dígitos que sigue), 2 los cambios al encabezado, 5 la cancelación del pedido elegido. El
+    ''' departamento es también el centro de gastos del pedido, que leen la impresión y los reportes.
     ''' </summary>
     Private Sub CmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAceptar.Click
         Dim Sql As String = ""
@@ -167,9 +168,9 @@ Partial Public Class frmPedidosSinInvTaldedex
                         AutoNumero = Val(Cmd.ExecuteScalar() & "") + 1
                         Pedido = Format(AutoNumero, "0000000000")
                         Sql = "Insert Into Pedidos (Id_Empresa, Pedido, Tipo, Estatus, EstatusImp, Confirmo, TempAutorizado, Id_Autorizacion, " &
-                              "Id_Sucursal, Fecha, Formato, Proveedor, Id_Cliente, LimiteCompras, Depto, Id_Comprador, Id_Solicita, Solicita, " &
+                              "Id_Sucursal, Fecha, Formato, Proveedor, Id_Cliente, LimiteCompras, Depto, CentroGastos, Id_Comprador, Id_Solicita, Solicita, " &
                               "Observ1, Observ2, Moneda, Id_Usuario, Fum) Values (@Empresa, @Pedido, @Tipo, @Estatus, @No, @Pendiente, " &
-                              "@Pendiente, 0, @Sucursal, @Fecha, @Formato, @Proveedor, @Cliente, @Limite, @Depto, @Comprador, @IdSolicita, " &
+                              "@Pendiente, 0, @Sucursal, @Fecha, @Formato, @Proveedor, @Cliente, @Limite, @Depto, @Depto, @Comprador, @IdSolicita, " &
                               "@Solicita, @Observ1, @Observ2, @Moneda, @Usuario, @Fum)"
                         Cmd.Parameters.AddWithValue("@Tipo", Trim(CmbTipo.Text))
                         Cmd.Parameters.AddWithValue("@Estatus", Trim(TxtEstatus.Text))
@@ -178,7 +179,7 @@ Partial Public Class frmPedidosSinInvTaldedex
                     Else
                         Pedido = Trim(TxtPedido.Text)
                         Sql = "Update Pedidos Set Id_Sucursal = @Sucursal, Fecha = @Fecha, Formato = @Formato, Proveedor = @Proveedor, " &
-                              "Id_Cliente = @Cliente, LimiteCompras = @Limite, Depto = @Depto, Id_Comprador = @Comprador, " &
+                              "Id_Cliente = @Cliente, LimiteCompras = @Limite, Depto = @Depto, CentroGastos = @Depto, Id_Comprador = @Comprador, " &
                               "Id_Solicita = @IdSolicita, Solicita = @Solicita, Observ1 = @Observ1, Observ2 = @Observ2, Moneda = @Moneda, " &
                               "Id_Usuario = @Usuario, Fum = @Fum Where Id_Empresa = @Empresa And Pedido = @Pedido"
                     End If

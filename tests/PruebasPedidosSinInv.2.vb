@@ -38,6 +38,23 @@ Partial Public Class PruebasPedidosSinInv
         Return reporte
     End Function
 
+    ''' Un pedido dado de alta en la pantalla, con un renglón por concepto (1 × 100 y 16 de IVA, en su sucursal).
+    Private Function PedidoConRenglones(ByVal sucursal As String, ParamArray conceptos() As String) As String
+        Dim numero = PedidoNuevo(sucursal)
+        Selecciona(numero)
+        Clic("CmdModificar")
+        Campo(Of TabControl)(forma, "SSTab").SelectedTab = Campo(Of TabPage)(forma, "TabArticulos")
+        Using New Dialogos(conceptos.Select(Function(c) CObj(Llena(c, sucursal, "1", "100", "16"))).ToArray())
+            For Each concepto In conceptos
+                Clic("CmdAgregaArticulos")
+            Next
+        End Using
+        Using New Dialogos()
+            Clic("CmdCancela")
+        End Using
+        Return numero
+    End Function
+
     <Test>
     Public Sub AgregaModificaConsultaYQuitaRenglones()
         Pedido("8900000001", "Captura", hoy, "PENDIENTE", cantidad:=0D)
@@ -136,18 +153,21 @@ Partial Public Class PruebasPedidosSinInv
                 Assert.That(mensajes.Todos, Does.Contain("Revision de Presupuesto"))
             End Using
 
-            Pedido("8900000002", "ACTUALIZAD", hoy, "SI")
-            Ejecuta("Update Pedidos Set CentroGastos = 'ADMON', Observ2 = 'NINGUNA' Where Pedido = '8900000002'")
-            Ejecuta("Insert Into PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, Pedida, Costo, ImpIva, CostoNeto) Values " &
-                    "('01', '8900000002', 1, 'FLETE', 2, 100, 16, 100), ('01', '8900000002', 2, 'MANIOBRAS', 1, 50, 8, 50)")
+            Dim numero = PedidoConRenglones("01", "FLETE", "MANIOBRAS")
+            ' Autorizado en frmAutorizaciones (PruebasAutorizaciones); se actualiza aquí.
+            Ejecuta("Update Pedidos Set TempAutorizado = 'SI' Where Pedido = @p0", numero)
+            Selecciona(numero)
+            Using New Dialogos()
+                Clic("CmdActualizar")
+            End Using
             Using New Dialogos(DialogResult.Yes)
-                ClicCelda("8900000002", "ColEstatusImp")
+                ClicCelda(numero, "ColEstatusImp")
             End Using
             Dim reporte = UltimoReporte()
             Assert.That(reporte.DataDefinition.FormulaFields.Item("NombreEmpresa").Text, [Is].EqualTo("'CYLEDOR SA DE CV'"))
-            Assert.That(reporte.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("Concepto")), [Is].EquivalentTo({"FLETE", "MANIOBRAS"}))
-            Assert.That(Valor("Select EstatusImp From Pedidos Where Pedido = '8900000002'"), [Is].EqualTo("SI"))
-            Assert.That(Renglon("8900000002").Cells("ColEstatusImp").Value, [Is].EqualTo("SI"))
+            Assert.That(reporte.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("Concepto") & "|" & r("CentroGastos")), [Is].EquivalentTo({"FLETE|GASTOS", "MANIOBRAS|GASTOS"}))
+            Assert.That(Valor("Select EstatusImp From Pedidos Where Pedido = @p0", numero), [Is].EqualTo("SI"))
+            Assert.That(Renglon(numero).Cells("ColEstatusImp").Value, [Is].EqualTo("SI"))
 
             Dim firma = Function(clave As String) CType(Sub(f As Form)
                                                             Campo(Of TextBox)(f, "txtUsuario").Text = "SUPER"
@@ -155,11 +175,11 @@ Partial Public Class PruebasPedidosSinInv
                                                             Campo(Of Button)(f, "CmdAceptar").PerformClick()
                                                         End Sub, Action(Of Form))
             Using mensajes As New Dialogos(firma("mala"), DialogResult.OK)
-                ClicCelda("8900000002", "ColEstatusImp")
+                ClicCelda(numero, "ColEstatusImp")
                 Assert.That(mensajes.Todos, Does.Contain("No Tienes Permiso"))
             End Using
             Using mensajes As New Dialogos(firma("clave"), DialogResult.Yes)
-                ClicCelda("8900000002", "ColEstatusImp")
+                ClicCelda(numero, "ColEstatusImp")
                 Assert.That(mensajes.Todos, Does.Contain("Deseas Generar El Reporte del Pedido"))
             End Using
             Assert.That(UltimoReporte().DataSource.Rows.Count, [Is].EqualTo(2))
@@ -171,17 +191,14 @@ Partial Public Class PruebasPedidosSinInv
 
     <Test>
     Public Sub ReportesResumidoYDetalladoDeLosPedidosListados()
-        Pedido("8900000001", "ACTUALIZAD", hoy, "SI")
-        Pedido("8900000002", "Captura", hoy, "SI", "07")
-        Ejecuta("Update Pedidos Set CentroGastos = 'ADMON', Observ2 = 'NINGUNA', Costo = 100, ImpIva = 16, Neto = 100 Where Pedido Like '89%'")
-        Ejecuta("Insert Into PedidosTienda (Id_Empresa, Pedido, Id_Sucursal1) Values ('01', '8900000001', '01'), ('01', '8900000002', '07')")
+        Dim uno = PedidoConRenglones("01", "FLETE"), dos = PedidoConRenglones("07", "FLETE")
         Dim periodo = "'Periodo Del : " & Format(hoy.AddDays(-10), "dd/MM/yyyy") & " Al " & Format(hoy, "dd/MM/yyyy") & "'"
 
         Using New Dialogos(DialogResult.Yes)
             Clic("BtnReporteResumido")
         End Using
         Assert.That(Valor("Select Count(*) From rpt_RepPedidosConInv"), [Is].EqualTo(2))
-        Assert.That(Valor("Select Total From rpt_RepPedidosConInv Where Pedido = '8900000002'"), [Is].EqualTo("116.00"))
+        Assert.That(Valor("Select Total From rpt_RepPedidosConInv Where Pedido = @p0", dos), [Is].EqualTo("116.00"))
         Dim reporte = UltimoReporte()
         Assert.That(reporte.DataDefinition.FormulaFields.Item("Titulo").Text, Does.Contain("Resumido"))
         Assert.That(reporte.DataDefinition.FormulaFields.Item("Periodo").Text, [Is].EqualTo(periodo))
@@ -190,7 +207,7 @@ Partial Public Class PruebasPedidosSinInv
             Clic("BtnReporteDetallado")
         End Using
         Assert.That(Valor("Select Count(*) From RptPedidosSinInvViajes"), [Is].EqualTo(2))
-        Assert.That(Valor("Select SubTotalArt From RptPedidosSinInvViajes Where Pedido = '8900000001'"), [Is].EqualTo("100.00"))
+        Assert.That(Valor("Select SubTotalArt From RptPedidosSinInvViajes Where Pedido = @p0", uno), [Is].EqualTo("100.00"))
         reporte = UltimoReporte()
         Assert.That(reporte.DataDefinition.FormulaFields.Item("Titulo").Text, Does.Contain("Detallado"))
         Assert.That(reporte.DataDefinition.FormulaFields.Item("Periodo").Text, [Is].EqualTo(periodo))

@@ -72,11 +72,11 @@ Partial Public Class PruebasPedidosSinInv
         Campo(Of DateTimePicker)(forma, "DpFechaFin").Value = hoy
     End Sub
 
-    ''' Quita los pedidos que escribió la prueba (8900000001...), lo que cuelga de ellos y el que dio de alta.
+    ''' Quita los pedidos que escribió la prueba (8900000001...), los que dio de alta y lo que cuelga de ellos.
     <TearDown>
     Public Sub BorraPedidosDeLaPrueba()
         For Each tabla In {"PedidoServicios", "PedidosTienda", "comhistorialAutorizaciones", "rpt_RepPedidosConInv", "RptPedidosSinInvViajes"}
-            Ejecuta("Delete From " & tabla & " Where Pedido Like '89%'")
+            Ejecuta("Delete From " & tabla & " Where Pedido Like '89%' Or Pedido In (Select Pedido From Pedidos Where Observ1 = 'PEDIDO NUEVO')")
         Next
         Ejecuta("Delete From Pedidos Where Pedido Like '89%' Or Observ1 = 'PEDIDO NUEVO'")
     End Sub
@@ -202,6 +202,40 @@ Partial Public Class PruebasPedidosSinInv
         Assert.That(Renglon(siguiente).Cells("ColAutorizado").Value, [Is].EqualTo("PENDIENTE"))
     End Sub
 
+    ''' Da de alta en la pantalla (Nuevo, lo que haga llena, Aceptar) un pedido del proveedor 9001; devuelve su número.
+    Private Function PedidoNuevo(Optional ByVal sucursal As String = "01", Optional ByVal llena As Action = Nothing) As String
+        Dim numero = Format(Val(Valor("Select Max(Pedido) From Pedidos Where Pedido Between '0000000000' And '9999999999'")) + 1, "0000000000")
+        Clic("CmdNuevo")
+        Campo(Of ComboBox)(forma, "CmbSucursal").Text = sucursal
+        Campo(Of TextBox)(forma, "TxtCodProveedor").Text = "9001"
+        Campo(Of TextBox)(forma, "TxtConcepto").Text = "PEDIDO NUEVO"
+        If llena IsNot Nothing Then llena()
+        Using New Dialogos()
+            Clic("CmdAceptar")
+        End Using
+        Return numero
+    End Function
+
+    <Test>
+    Public Sub DosPedidosNuevosSeguidosGuardanLoQueMuestraSuEncabezado()
+        Dim moneda = Campo(Of ComboBox)(forma, "CmbMoneda"), formato = Campo(Of ComboBox)(forma, "CmbTipoDocto"),
+            solicita = Campo(Of ComboBox)(forma, "CmbSolicitaPedido")
+        Dim primero = PedidoNuevo("07", Sub()
+                                            moneda.Text = "USD"
+                                            formato.Text = "NOTA DE VENTA"
+                                            solicita.SelectedValue = idCompra2
+                                        End Sub)
+        Dim encabezado As String() = Nothing
+        Dim segundo = PedidoNuevo(llena:=Sub() encabezado = {moneda.Text, formato.Text, solicita.Text, CStr(solicita.SelectedIndex)})
+        Assert.That(encabezado, [Is].EqualTo({"MN", "FACTURA", "", "-1"}))
+
+        Dim guardado = "Select Moneda + '|' + Formato + '|' + Solicita + '|' + CentroGastos From Pedidos Where Pedido = @p0"
+        Assert.That(Valor(guardado, primero), [Is].EqualTo("USD|NOTA DE VENTA|COMPRADOR DOS|GASTOS"))
+        Assert.That(Valor("Select Id_Solicita From Pedidos Where Pedido = @p0", primero), [Is].EqualTo(idCompra2))
+        Assert.That(Valor(guardado, segundo), [Is].EqualTo("MN|FACTURA||GASTOS"))
+        Assert.That(Valor("Select Id_Solicita From Pedidos Where Pedido = @p0", segundo), [Is].EqualTo(DBNull.Value))
+    End Sub
+
     <Test>
     Public Sub PedidoNuevoSinProveedorSeRechaza()
         Dim antes = CInt(Valor("Select Count(*) From Pedidos"))
@@ -284,19 +318,11 @@ Partial Public Class PruebasPedidosSinInv
         End Try
     End Sub
 
-    ''' CmdCancelar trabaja con el estatus del último pedido consultado.
-    Private Sub ConsultaYRegresa(ByVal numero As String)
-        Selecciona(numero)
-        Clic("CmdConsultar")
-        Clic("CmdCancela")
-        Selecciona(numero)
-    End Sub
-
     <Test>
-    Public Sub CancelaPedidos()
+    Public Sub CancelaDesdeLaListaSegunElEstatusDelPedidoElegido()
         Pedido("8900000001", "Captura", hoy, "PENDIENTE")
         Ejecuta("Insert Into PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto) Values ('01', '8900000001', 1, 'FLETE')")
-        ConsultaYRegresa("8900000001")
+        Selecciona("8900000001")
         Using mensajes As New Dialogos(DialogResult.Yes, DialogResult.OK)
             Clic("CmdCancelar")
             Assert.That(mensajes.Todos, Does.Contain("Ha Sido Eliminado"))
@@ -306,7 +332,7 @@ Partial Public Class PruebasPedidosSinInv
         Assert.That(Lista(), Has.No.Member("8900000001"))
 
         Pedido("8900000002", "ACTUALIZAD", hoy, "SI")
-        ConsultaYRegresa("8900000002")
+        Selecciona("8900000002")
         Using mensajes As New Dialogos(DialogResult.No)
             Clic("CmdCancelar")
             Assert.That(mensajes.Todos, Does.Contain("Presenta un Estatus de : ACTUALIZAD"))
@@ -319,7 +345,7 @@ Partial Public Class PruebasPedidosSinInv
         Assert.That(EstatusDe("8900000002"), [Is].EqualTo("CANCELADO"))
         Assert.That(Renglon("8900000002").DefaultCellStyle.BackColor, [Is].EqualTo(Color.LightPink))
 
-        ConsultaYRegresa("8900000002")
+        Selecciona("8900000002")
         Using mensajes As New Dialogos()
             Clic("CmdCancelar")
             Assert.That(mensajes.Todos, Does.Contain("ya ha sido cancelado"))
