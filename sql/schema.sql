@@ -59,7 +59,7 @@ CREATE TABLE Pedidos (
     Pedido          VarChar(10)   NOT NULL PRIMARY KEY,
     Fecha           DateTime      NOT NULL,
     Tipo            VarChar(10)   NOT NULL,
-    Formato         VarChar(15)   NULL,
+    Formato         VarChar(20)   NULL,
     Proveedor       VarChar(10)   NOT NULL,
     Id_Cliente      VarChar(10)   NULL,
     LimiteCompras   VarChar(30)   NULL,

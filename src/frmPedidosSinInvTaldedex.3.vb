@@ -219,6 +219,15 @@ e_Rellena:
         End If
     End Sub
 
+    Private Sub cmdBuscaProvConsulta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBuscaProvConsulta.Click
+        ' The selection dialog hands back its choice through Glb_Proveedor; the name is shown as
+        ' when the code box is left.
+        frmSelProveedor.CboTipo.Text = CboTipoProv.Text
+        frmSelProveedor.ShowDialog()
+        txtProveedor.Text = Glb_Proveedor
+        txtProveedor_LostFocus(sender, e)
+    End Sub
+
     Private Sub CmdConsultar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdConsultar.Click
         ' A grid with a single row is treated as empty here.
         If Grid.Rows.Count <= 1 Then

@@ -381,7 +381,6 @@ Partial Class frmPedidosSinInvTaldedex
         '
         'CboSucursalConsulta
         '
-        Me.CboSucursalConsulta.Items.AddRange(New Object() {""})
         Me.CboSucursalConsulta.Location = New System.Drawing.Point(418, 18)
         Me.CboSucursalConsulta.Name = "CboSucursalConsulta"
         Me.CboSucursalConsulta.Size = New System.Drawing.Size(80, 21)
@@ -412,7 +411,7 @@ Partial Class frmPedidosSinInvTaldedex
         Me.CboDepartamentoConsulta.Items.AddRange(New Object() {"TODOS", "GASTOS"})
         Me.CboDepartamentoConsulta.Location = New System.Drawing.Point(758, 18)
         Me.CboDepartamentoConsulta.Name = "CboDepartamentoConsulta"
-        Me.CboDepartamentoConsulta.Size = New System.Drawing.Size(120, 21)
+        Me.CboDepartamentoConsulta.Size = New System.Drawing.Size(100, 21)
         '
         'Label8
         '
@@ -767,7 +766,7 @@ Partial Class frmPedidosSinInvTaldedex
         Me.Fra_Pedidos.Controls.Add(Me.txtFum)
         Me.Fra_Pedidos.Location = New System.Drawing.Point(6, 4)
         Me.Fra_Pedidos.Name = "Fra_Pedidos"
-        Me.Fra_Pedidos.Size = New System.Drawing.Size(1144, 400)
+        Me.Fra_Pedidos.Size = New System.Drawing.Size(1144, 452)
         Me.Fra_Pedidos.Text = "Pedido"
         '
         'Label10

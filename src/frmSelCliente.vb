@@ -6,6 +6,7 @@ Imports System.Data.SqlClient
 Public Class frmSelCliente
 
     Private Sub frmSelCliente_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Glb_IdCliente = ""
         Dim tabla As New DataTable
         Using cnn = Glb_cnnServer()
             tabla.Load(New SqlCommand("Select Id_Cliente, Nombre From Clientes Order By Nombre", cnn).ExecuteReader())

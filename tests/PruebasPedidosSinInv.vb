@@ -134,6 +134,51 @@ Partial Public Class PruebasPedidosSinInv
         Assert.That(Lista(), [Is].EquivalentTo({"8800000006"}))
     End Sub
 
+    ''' En una lista de selección (frmSelProveedor, frmSelCliente): elige el renglón con ese valor y acepta, o sale.
+    Private Shared Function Elige(ByVal columna As String, ByVal valor As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim g = Campo(Of DataGridView)(f, "Grid")
+                   If valor IsNot Nothing Then g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(columna).Value) = valor).Cells(0)
+                   Campo(Of Button)(f, If(valor Is Nothing, "CmdSalir", "CmdAceptar")).PerformClick()
+               End Sub
+    End Function
+
+    <Test>
+    Public Sub LaBusquedaDeProveedorDelFiltroFiltraLaLista()
+        Using New Dialogos(Elige("Proveedor", "9003"))
+            Clic("cmdBuscaProvConsulta")
+        End Using
+        Assert.That(Campo(Of TextBox)(forma, "txtProveedor").Text, [Is].EqualTo("9003"))
+        Assert.That(Campo(Of TextBox)(forma, "txtProveedorConsulta").Text, [Is].EqualTo("PROVEEDOR TRES"))
+        Assert.That(Lista(), [Is].EqualTo({"8800000006"}))
+    End Sub
+
+    <Test>
+    Public Sub SalirDeLaBusquedaDeClienteLoDejaVacio()
+        Clic("CmdNuevo")
+        Try
+            Using New Dialogos(Elige("Id_Cliente", "C1"))
+                Clic("BtnBuscaCli")
+            End Using
+            Assert.That(Campo(Of TextBox)(forma, "TxtIdCliente").Text, [Is].EqualTo("C1"))
+            Using New Dialogos(Elige("Id_Cliente", Nothing))
+                Clic("BtnBuscaCli")
+            End Using
+            Assert.That(Campo(Of TextBox)(forma, "TxtIdCliente").Text, [Is].Empty)
+        Finally
+            Using New Dialogos()
+                Clic("CmdCancela")
+            End Using
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub ElEncabezadoCabeEnSuMarcoYElFiltroDeSucursalNoTieneRenglonVacio()
+        Dim marco = Campo(Of GroupBox)(forma, "Fra_Pedidos")
+        Assert.That(marco.Controls.Cast(Of Control).Where(Function(c) c.Bottom > marco.DisplayRectangle.Bottom).Select(Function(c) c.Name), [Is].Empty)
+        Assert.That(Campo(Of ComboBox)(forma, "CboSucursalConsulta").Items, [Is].EqualTo({"TODAS", "01", "07"}))
+    End Sub
+
     <Test>
     Public Sub ElRangoDeFechasDejaVerLosPedidosEnCaptura()
         Campo(Of DateTimePicker)(forma, "DpFechaIni").Value = hoy.AddDays(-1)
