@@ -246,14 +246,6 @@ L3:
             RefrescaFechaPedidoNew = False
             RefrescaDeptoPedidoNew = False
 
-            ' Index 2 is ColVer in the designer's column order, so moving that column changes what
-            ' this test matches.
-            If Grid.CurrentCell.ColumnIndex = 2 And _
-               Grid.CurrentCell.RowIndex < Grid.Rows.Count - 1 And _
-               Grid.Rows.Count >= 1 Then
-                ChecaPedido(Grid.Columns(e.ColumnIndex).Name)
-            End If
-
             ' A click on the checkbox of the last row does not toggle only that row. It asks
             ' first, then marks or clears the whole grid.
             If Grid.Columns(e.ColumnIndex).Name = "ColChk" And _
@@ -268,7 +260,6 @@ L3:
                Grid.Columns(e.ColumnIndex).Name = "ColBoletas" Or _
                Grid.Columns(e.ColumnIndex).Name = "ColDepartamento" Or _
                Grid.Columns(e.ColumnIndex).Name = "ColVer") And _
-               Grid.CurrentCell.RowIndex < Grid.Rows.Count - 1 And _
                Grid.Rows.Count >= 1 Then
 
                 ChecaPedido(Grid.Columns(e.ColumnIndex).Name)

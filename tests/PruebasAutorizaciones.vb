@@ -115,27 +115,29 @@ Public Class PruebasAutorizaciones
         Assert.That(Lista(), [Is].EquivalentTo({"AUT0000001", "AUT0000002", "AUT0000003", "AUT0000004"}))
     End Sub
 
-    <Test>
-    Public Sub ElDetalleAutorizaORechazaYLaSolicitudSaleDeLaLista()
-        Dim filas = Lista("PENDIENTE")
-        Dim autorizada = filas(0), rechazada = filas(1)
-        ' El clic en Ver abre el detalle; al quitar el renglón, el mismo clic abre el del siguiente.
-        Using New Dialogos(Cierra(Sub(f) Campo(Of Button)(f, "CmdAutorizar").PerformClick()), DialogResult.Cancel)
-            Clic(0, "ColVer")
+    ''' Un clic en Ver del renglón que contesta el detalle con ese botón; cuenta los detalles abiertos.
+    Private Function Ver(ByVal fila As Integer, ByVal boton As String) As Integer
+        Using mensajes As New Dialogos(Cierra(Sub(f) Campo(Of Button)(f, boton).PerformClick()))
+            Clic(fila, "ColVer")
+            Return mensajes.Textos.Count
         End Using
-        Assert.That(Pedidos(), [Is].EqualTo({rechazada}))
-        Assert.That(Valor("Select Autorizado From comhistorialAutorizaciones Where Pedido = @p0 And id_autoriza = 1", autorizada), [Is].EqualTo("AUTORIZADO"))
-        Assert.That(Valor("Select TempAutorizado From Pedidos Where Pedido = @p0", autorizada), [Is].EqualTo("SI"))
+    End Function
 
-        Ejecuta("Insert Into Pedidos (Id_Empresa, Id_Sucursal, Pedido, Fecha, Tipo, Proveedor, Observ1) Values ('01', '03', 'AUT0000006', @p0, 'SININVENT', '200', 'TONER')", Date.Today)
-        Ejecuta("Insert Into comhistorialAutorizaciones (id_empresa, Pedido, FechaSolicitud, id_Solicita, id_autoriza, Autoriza, Autorizado) Values ('01', 'AUT0000006', @p0, 1, 1, 'ADMINISTRADOR', 'PENDIENTE')", Date.Today)
-        Assert.That(Lista("PENDIENTE"), [Is].EqualTo({rechazada, "AUT0000006"}))
-        Using New Dialogos(Cierra(Sub(f) Campo(Of Button)(f, "CmdRechazar").PerformClick()), DialogResult.Cancel)
-            Clic(0, "ColVer")
-        End Using
-        Assert.That(Valor("Select Autorizado From comhistorialAutorizaciones Where Pedido = @p0 And id_autoriza = 1", rechazada), [Is].EqualTo("RECHAZADO"))
-        Assert.That(Valor("Select TempAutorizado From Pedidos Where Pedido = @p0", rechazada), [Is].EqualTo("NO"))
-        Assert.That(Pedidos(), [Is].EqualTo({"AUT0000006"}))
+    <Test>
+    Public Sub VerAbreUnSoloDetalleQueAutorizaORechazaHastaLaUnicaSolicitud()
+        Dim filas = Lista("PENDIENTE")
+        Assert.That(Ver(0, "CmdSalir"), [Is].EqualTo(1))
+        Assert.That(Pedidos(), [Is].EqualTo(filas))
+
+        Assert.That(Ver(1, "CmdRechazar"), [Is].EqualTo(1))
+        Assert.That(Valor("Select Autorizado From comhistorialAutorizaciones Where Pedido = @p0 And id_autoriza = 1", filas(1)), [Is].EqualTo("RECHAZADO"))
+        Assert.That(Valor("Select TempAutorizado From Pedidos Where Pedido = @p0", filas(1)), [Is].EqualTo("NO"))
+        Assert.That(Pedidos(), [Is].EqualTo({filas(0)}))
+
+        Assert.That(Ver(0, "CmdAutorizar"), [Is].EqualTo(1))
+        Assert.That(Valor("Select Autorizado From comhistorialAutorizaciones Where Pedido = @p0 And id_autoriza = 1", filas(0)), [Is].EqualTo("AUTORIZADO"))
+        Assert.That(Valor("Select TempAutorizado From Pedidos Where Pedido = @p0", filas(0)), [Is].EqualTo("SI"))
+        Assert.That(Pedidos(), [Is].Empty)
     End Sub
 
     <Test>

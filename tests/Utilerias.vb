@@ -75,9 +75,10 @@ Public Class Dialogos
     End Sub
 
     Private Sub reloj_Tick(sender As Object, e As EventArgs) Handles reloj.Tick
-        ' El modal de más arriba es el último abierto; cada uno se contesta una sola vez.
+        ' El modal de más arriba es el último abierto; se contesta una vez cada vez que se muestra.
         For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse()
             If Not f.Modal OrElse Not f.Visible OrElse Not atendidas.Add(f) Then Continue For
+            AddHandler f.VisibleChanged, AddressOf Oculta
             Dim texto = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
             Textos.Add(If(texto Is Nothing, f.Text, CStr(texto.GetValue(f))))
             Dim respuesta As Object = If(respuestas.Count > 0, respuestas.Dequeue(), DialogResult.OK)
@@ -92,6 +93,13 @@ Public Class Dialogos
             End If
             Exit For
         Next
+    End Sub
+
+    Private Sub Oculta(sender As Object, e As EventArgs)
+        Dim f = CType(sender, Form)
+        If f.Visible Then Exit Sub
+        atendidas.Remove(f)
+        RemoveHandler f.VisibleChanged, AddressOf Oculta
     End Sub
 
     Private Shared Iterator Function Controles(ByVal padre As Control) As IEnumerable(Of Control)
