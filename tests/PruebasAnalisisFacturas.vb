@@ -231,4 +231,33 @@ Public Class PruebasAnalisisFacturas
         End Using
     End Sub
 
+    Private Declare Function dup Lib "libc" (ByVal fd As Integer) As Integer
+    Private Declare Function dup2 Lib "libc" (ByVal fd As Integer, ByVal fd2 As Integer) As Integer
+
+    ''' "Abrir carpeta" arranca explorer.exe desde PATH (stubs/Explorer, como lo pone iniciar.sh); lo que
+    ''' el sustituto escribe en la salida estándar, que hereda del programa, queda en un archivo.
+    <Test>
+    Public Sub AbrirCarpetaLlegaAlExplorerConLaRutaDeLaFactura()
+        Carga()
+        Dim grid = Campo(Of DataGridView)(forma, "dgvFacturas")
+        grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("Archivo").Value) = "F2.xml").Cells("Archivo")
+        Dim salida = Path.Combine(carpeta, "explorer.txt"), consola = dup(1)
+        Using archivo = File.Create(salida)
+            dup2(archivo.SafeFileHandle.DangerousGetHandle().ToInt32(), 1)
+            Try
+                Campo(Of ToolStripMenuItem)(forma, "mnuAbrirCarpeta").PerformClick()
+            Finally
+                dup2(consola, 1)
+            End Try
+        End Using
+        Dim texto = ""
+        For i = 1 To 50
+            texto = File.ReadAllText(salida)
+            If texto <> "" Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.That(texto, [Is].EqualTo("explorer.exe: abre la carpeta " & carpeta & " y selecciona F2.xml" & vbLf))
+        Assert.That(forma.Visible, [Is].True)
+    End Sub
+
 End Class
