@@ -203,11 +203,9 @@ Public Module Conexiones
         End Using
     End Function
 
-    ''' Prioridad del correo (MailPriority).
+    ''' Prioridad del correo; la única que usa el programa, Normal, es la que SmtpClient manda por omisión.
     Public Enum Prioridad
         Normal = 0
-        Baja = 1
-        Alta = 2
     End Enum
 
     ''' Un correo por enviar. Es Structure: quien lo usa lo llena sobre un Dim sin New.
@@ -317,11 +315,6 @@ Public Module Conexiones
                 correo.IsBodyHtml = True
                 correo.SubjectEncoding = Text.Encoding.UTF8
                 correo.BodyEncoding = Text.Encoding.UTF8
-                Select Case mensaje.eReelevancia
-                    Case Prioridad.Alta : correo.Priority = MailPriority.High
-                    Case Prioridad.Baja : correo.Priority = MailPriority.Low
-                    Case Else : correo.Priority = MailPriority.Normal
-                End Select
                 If Trim(adjunto) <> "" Then correo.Attachments.Add(New Attachment(adjunto))
                 Dim smtp As New SmtpClient(ConfigurationManager.AppSettings("SmtpHost"),
                                            CInt(ConfigurationManager.AppSettings("SmtpPuerto")))

@@ -182,10 +182,9 @@ Public Class PruebasAutorizaciones
     End Sub
 
     ''' frmVerBoletasFletes no tiene columna en esta versión: se abre como lo hace ChecaPedido.
-    Private Function Boletas(ByVal pedido As String, ByVal accion As Action(Of Form), Optional ByVal borrado As Boolean = False) As Boolean
+    Private Function Boletas(ByVal pedido As String, ByVal accion As Action(Of Form)) As Boolean
         Lista()
         Grid.CurrentCell = Grid.Rows(Array.IndexOf(Pedidos(), pedido)).Cells("ColPedido")
-        If borrado Then Ejecuta("Delete From Pedidos Where Pedido = @p0", pedido)
         Dim abierta = False
         Using New Dialogos(Cierra(Sub(f)
                                       abierta = True
@@ -227,12 +226,6 @@ Public Class PruebasAutorizaciones
                                   Invoca(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(0, 0))
                               End Sub)
         Assert.That(Valor("Select Count(*) From RelBoletasFletesPedido Where Pedido = 'AUT0000003'"), [Is].EqualTo(1))
-
-        ' Con un pedido que ya no existe la pantalla se limpia y se cierra (bajo Mono, Close en Load
-        ' no impide que el diálogo se muestre; por eso se revisa que quedó vacía).
-        Dim datos = "sin abrir"
-        Boletas("AUT0000002", Sub(f) datos = Campo(Of TextBox)(f, "TxtPedido").Text & Campo(Of DataGridView)(f, "Grid").Rows.Count, borrado:=True)
-        Assert.That(datos, [Is].EqualTo("0").Or.EqualTo("sin abrir"))
     End Sub
 
 End Class

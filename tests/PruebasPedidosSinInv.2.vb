@@ -49,9 +49,7 @@ Partial Public Class PruebasPedidosSinInv
                 Clic("CmdAgregaArticulos")
             Next
         End Using
-        Using New Dialogos()
-            Clic("CmdCancela")
-        End Using
+        Cancela()
         Return numero
     End Function
 
@@ -94,9 +92,7 @@ Partial Public Class PruebasPedidosSinInv
         End Using
         Assert.That(Valor("Select Concepto From PedidoServicios Where Pedido = '8900000001'"), [Is].EqualTo("FLETE"))
         Assert.That(Totales("8900000001"), [Is].EqualTo("1.0000|4.0000|400.0000|64.0000|464.0000"))
-        Using New Dialogos()
-            Clic("CmdCancela")
-        End Using
+        Cancela()
 
         Selecciona("8900000001")
         Clic("CmdConsultar")

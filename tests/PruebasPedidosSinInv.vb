@@ -98,6 +98,13 @@ Partial Public Class PruebasPedidosSinInv
         Return Grid.Rows.Cast(Of DataGridViewRow).Take(Grid.Rows.Count - 1).Select(Function(r) CStr(r.Cells("ColPedido").Value)).ToArray()
     End Function
 
+    ''' Cancelar (la acción en curso), contestando su aviso.
+    Private Sub Cancela()
+        Using New Dialogos()
+            Clic("CmdCancela")
+        End Using
+    End Sub
+
     Private Function Renglon(ByVal numero As String) As DataGridViewRow
         Return Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ColPedido").Value) = numero)
     End Function
@@ -166,9 +173,7 @@ Partial Public Class PruebasPedidosSinInv
             End Using
             Assert.That(Campo(Of TextBox)(forma, "TxtIdCliente").Text, [Is].Empty)
         Finally
-            Using New Dialogos()
-                Clic("CmdCancela")
-            End Using
+            Cancela()
         End Try
     End Sub
 
@@ -293,9 +298,7 @@ Partial Public Class PruebasPedidosSinInv
         End Using
         Assert.That(CInt(Valor("Select Count(*) From Pedidos")), [Is].EqualTo(antes))
         Assert.That(Campo(Of Button)(forma, "CmdAceptar").Enabled, [Is].True)
-        Using New Dialogos()
-            Clic("CmdCancela")
-        End Using
+        Cancela()
         Assert.That(Campo(Of Button)(forma, "CmdNuevo").Enabled, [Is].True)
     End Sub
 
@@ -317,9 +320,7 @@ Partial Public Class PruebasPedidosSinInv
             Assert.That(clave.Text, [Is].Empty)
             Assert.That(nombre.Text, [Is].Empty)
         Finally
-            Using New Dialogos()
-                Clic("CmdCancela")
-            End Using
+            Cancela()
         End Try
     End Sub
 

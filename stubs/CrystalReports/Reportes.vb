@@ -15,9 +15,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public ReadOnly Property FileName As String = ""
         Public ReadOnly Property DataSource As DataTable
 
-        ''' El archivo del diseño; su ruta queda como nombre del reporte.
+        ''' El archivo del diseño; su ruta queda como nombre del reporte, que empieza sin fórmulas ni datos.
         Public Sub Load(ByVal filename As String)
             _FileName = filename
+            DataDefinition.FormulaFields.Clear()
+            _DataSource = Nothing
         End Sub
 
         Public Sub SetDataSource(ByVal dataSet As DataTable)

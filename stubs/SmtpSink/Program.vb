@@ -1,7 +1,7 @@
 ' Stand-in mail server, used only to run and test cyleDor on this machine (no mail server here).
 ' An SMTP sink on 127.0.0.1: it accepts every message and writes it, as received (headers and body
 ' as the client encoded them), to an .eml file in a folder. It speaks only the commands that
-' System.Net.Mail.SmtpClient sends: EHLO/HELO, MAIL FROM, RCPT TO, DATA, RSET, NOOP, QUIT.
+' System.Net.Mail.SmtpClient sends: EHLO, MAIL FROM, RCPT TO, DATA, QUIT.
 '
 '   mono SmtpSink.exe --port N --dir carpeta
 
@@ -46,7 +46,7 @@ Module Program
                         Dim linea = LeeLinea(s)
                         If linea Is Nothing Then Exit Do
                         Dim cmd = linea.ToUpperInvariant()
-                        If cmd.StartsWith("EHLO") OrElse cmd.StartsWith("HELO") Then
+                        If cmd.StartsWith("EHLO") Then
                             Responde(s, "250 localhost")
                         ElseIf cmd.StartsWith("MAIL FROM:") Then
                             de = Direccion(linea.Substring(10)) : para.Clear()
@@ -68,11 +68,6 @@ Module Program
                             Guarda(de, para, texto.ToString())
                             de = "" : para.Clear()
                             Responde(s, "250 OK queued")
-                        ElseIf cmd = "RSET" Then
-                            de = "" : para.Clear()
-                            Responde(s, "250 OK")
-                        ElseIf cmd = "NOOP" Then
-                            Responde(s, "250 OK")
                         ElseIf cmd = "QUIT" Then
                             Responde(s, "221 Bye")
                             Exit Do

@@ -1,7 +1,7 @@
 ' Stand-in for SQL Server, used only to run and test cyleDor on this machine (no SQL Server here).
 ' This file is the entry point: it reads the command line, prepares the PostgreSQL database (citext,
-' the string + operator, Year/Month/Day/GetDate, whole numbers assignable to boolean columns), runs
-' the --load scripts batch by batch, then listens on 127.0.0.1 with one thread per client connection.
+' the string + operator, Year/Month/GetDate), runs the --load scripts batch by batch, then listens on
+' 127.0.0.1 with one thread per client connection.
 '
 '   mono SqlServerStandIn.exe --port N | --config cyleDor.exe.config  --pg "<Npgsql connection string>" [--load file.sql ...]
 
@@ -18,9 +18,7 @@ Module Program
         "CREATE OPERATOR + (RIGHTARG = text, FUNCTION = tsql_plus)",
         "CREATE OR REPLACE FUNCTION year(timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT extract(year FROM $1)::integer'",
         "CREATE OR REPLACE FUNCTION month(timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT extract(month FROM $1)::integer'",
-        "CREATE OR REPLACE FUNCTION day(timestamp) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT extract(day FROM $1)::integer'",
-        "CREATE OR REPLACE FUNCTION getdate() RETURNS timestamp LANGUAGE sql STABLE AS 'SELECT localtimestamp'",
-        "UPDATE pg_cast SET castcontext = 'a' WHERE castsource = 'integer'::regtype AND casttarget = 'boolean'::regtype"}
+        "CREATE OR REPLACE FUNCTION getdate() RETURNS timestamp LANGUAGE sql STABLE AS 'SELECT localtimestamp'"}
 
     Function Main(args As String()) As Integer
         Dim port = 0, pgConnection = "", scripts As New List(Of String), opt = ""
@@ -74,20 +72,20 @@ Module Program
         Return 0
     End Function
 
-    ''' <summary>Runs a T-SQL script, batch by batch (batches end at lines that say GO).</summary>
+    ''' <summary>Runs a T-SQL script, batch by batch (batches end at lines that say GO; one statement each).</summary>
     Private Function LoadScript(file As String, pg As NpgsqlConnection) As Boolean
         Dim batch As New StringBuilder
         For Each line In IO.File.ReadAllLines(file).Concat({"GO"})
             If Not line.Trim().Equals("GO", StringComparison.OrdinalIgnoreCase) Then batch.AppendLine(line) : Continue For
-            For Each st In TSql.Translate(batch.ToString())
-                Try
-                    Using cmd As New NpgsqlCommand(st.Sql, pg) : cmd.ExecuteNonQuery() : End Using
-                Catch ex As PostgresException
-                    Console.Error.WriteLine(file & ": " & ex.MessageText & vbLf & "  en: " & st.Sql)
-                    Return False
-                End Try
-            Next
+            Dim st = TSql.Translate(batch.ToString())
             batch.Clear()
+            If st Is Nothing Then Continue For
+            Try
+                Using cmd As New NpgsqlCommand(st.Sql, pg) : cmd.ExecuteNonQuery() : End Using
+            Catch ex As PostgresException
+                Console.Error.WriteLine(file & ": " & ex.MessageText & vbLf & "  en: " & st.Sql)
+                Return False
+            End Try
         Next
         Return True
     End Function

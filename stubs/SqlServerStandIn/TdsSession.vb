@@ -1,6 +1,6 @@
 ' Stand-in for SQL Server, used only to run and test cyleDor on this machine (no SQL Server here).
 ' This file serves one client connection in the TDS protocol that System.Data.SqlClient speaks:
-' PRELOGIN (no encryption), LOGIN7, SQL batches and sp_executesql RPCs. Every statement goes, through
+' PRELOGIN (no encryption), LOGIN7, SQL batches and sp_executesql RPCs. Each statement goes, through
 ' TSql.Translate, to this connection's own PostgreSQL connection (autocommit), and the rows come back
 ' as TDS result sets with typed columns.
 
@@ -152,26 +152,14 @@ Public Class TdsSession
         Dim type = m(pos), p As New Param With {.Value = DBNull.Value}
         pos += 1
         Select Case type
-            Case &H26, &H68, &H6D, &H6F ' INTN, BITN, FLTN, DATETIMN
+            Case &H26, &H6F ' INTN (int), DATETIMN (datetime)
                 Dim len = m(pos + 1)
                 pos += 2
-                If len > 0 Then
-                    Select Case type * 100 + len
-                        Case &H26 * 100 + 1 : p.Value = CShort(m(pos))
-                        Case &H26 * 100 + 2 : p.Value = BitConverter.ToInt16(m, pos)
-                        Case &H26 * 100 + 4 : p.Value = BitConverter.ToInt32(m, pos)
-                        Case &H26 * 100 + 8 : p.Value = BitConverter.ToInt64(m, pos)
-                        Case &H68 * 100 + 1 : p.Value = m(pos) <> 0
-                        Case &H6D * 100 + 4 : p.Value = BitConverter.ToSingle(m, pos)
-                        Case &H6D * 100 + 8 : p.Value = BitConverter.ToDouble(m, pos)
-                        Case &H6F * 100 + 4 : p.Value = Day1900.AddDays(BitConverter.ToUInt16(m, pos)).AddMinutes(BitConverter.ToUInt16(m, pos + 2))
-                        Case &H6F * 100 + 8 : p.Value = Day1900.AddDays(BitConverter.ToInt32(m, pos)).AddTicks(CLng(BitConverter.ToUInt32(m, pos + 4)) * 100000 \ 3)
-                    End Select
-                End If
+                If len > 0 AndAlso type = &H26 Then p.Value = BitConverter.ToInt32(m, pos)
+                If len > 0 AndAlso type = &H6F Then p.Value = Day1900.AddDays(BitConverter.ToInt32(m, pos)).AddTicks(CLng(BitConverter.ToUInt32(m, pos + 4)) * 100000 \ 3)
                 pos += len
-                p.Type = If(TypeOf p.Value Is DateTime, NpgsqlDbType.Timestamp, If(type = &H68, NpgsqlDbType.Boolean, If(TypeOf p.Value Is Single, NpgsqlDbType.Real, If(type = &H6D, NpgsqlDbType.Double,
-                         If(TypeOf p.Value Is Long, NpgsqlDbType.Bigint, If(TypeOf p.Value Is Short, NpgsqlDbType.Smallint, NpgsqlDbType.Integer))))))
-            Case &H6A, &H6C ' DECIMALN, NUMERICN
+                p.Type = If(type = &H6F, NpgsqlDbType.Timestamp, NpgsqlDbType.Integer)
+            Case &H6C ' NUMERICN (decimal)
                 Dim scale = m(pos + 2), len = m(pos + 3), b(15) As Byte
                 pos += 4
                 If len > 0 Then
@@ -179,41 +167,17 @@ Public Class TdsSession
                     p.Value = New Decimal(BitConverter.ToInt32(b, 0), BitConverter.ToInt32(b, 4), BitConverter.ToInt32(b, 8), m(pos) = 0, scale)
                 End If
                 pos += len : p.Type = NpgsqlDbType.Numeric
-            Case &H2A, &H28 ' DATETIME2N (scale, time, date), DATEN
-                If type = &H2A Then pos += 1
-                Dim len = m(pos), scale = If(type = &H2A, m(pos - 1), 0)
-                If len > 0 Then
-                    Dim time(7) As Byte, days(3) As Byte
-                    Array.Copy(m, pos + 1, time, 0, len - 3) : Array.Copy(m, pos + len - 2, days, 0, 3)
-                    p.Value = New DateTime(BitConverter.ToInt32(days, 0) * TimeSpan.TicksPerDay + BitConverter.ToInt64(time, 0) * CLng(10 ^ (7 - scale)))
-                End If
-                pos += 1 + len : p.Type = NpgsqlDbType.Timestamp
-            Case &HE7, &HA7, &HEF, &HAF ' NVARCHAR, VARCHAR, NCHAR, CHAR
-                Dim max = BitConverter.ToUInt16(m, pos), enc = If(type = &HE7 OrElse type = &HEF, Encoding.Unicode, Encoding.GetEncoding(28591))
+            Case &HE7 ' NVARCHAR
                 pos += 7
-                If max = &HFFFF Then
-                    If BitConverter.ToInt64(m, pos) <> -1 Then
-                        Dim text As New MemoryStream, chunk As Integer
-                        pos += 8
-                        Do
-                            chunk = BitConverter.ToInt32(m, pos) : text.Write(m, pos + 4, chunk) : pos += 4 + chunk
-                        Loop While chunk > 0
-                        p.Value = enc.GetString(text.ToArray())
-                    Else
-                        pos += 8
-                    End If
-                Else
-                    Dim len = BitConverter.ToUInt16(m, pos)
-                    If len <> &HFFFF Then p.Value = enc.GetString(m, pos + 2, len) Else len = 0
-                    pos += 2 + len
-                End If
+                Dim len = BitConverter.ToUInt16(m, pos)
+                If len <> &HFFFF Then p.Value = Encoding.Unicode.GetString(m, pos + 2, len) Else len = 0
+                pos += 2 + len
                 p.Type = NpgsqlDbType.Unknown ' PostgreSQL takes it as text, citext, a date or a number, as the query needs
-            Case &H63, &H23 ' NTEXT, TEXT: SqlClient sends the text of sp_executesql this way past 4000 characters
-                Dim enc = If(type = &H63, Encoding.Unicode, Encoding.GetEncoding(28591))
+            Case &H63 ' NTEXT: SqlClient sends the text of sp_executesql this way past 4000 characters
                 pos += 4 + 5
                 Dim len = BitConverter.ToInt32(m, pos)
                 pos += 4
-                If len >= 0 Then p.Value = enc.GetString(m, pos, len) : pos += len
+                If len >= 0 Then p.Value = Encoding.Unicode.GetString(m, pos, len) : pos += len
                 p.Type = NpgsqlDbType.Unknown
             Case Else
                 Throw New NotSupportedException(String.Format("El sustituto de SQL Server no lee parámetros de tipo TDS 0x{0:X2}.", type))
@@ -221,15 +185,16 @@ Public Class TdsSession
         Return p
     End Function
 
-    ''' <summary>Runs a batch: each statement gives its rows or its count; the first error stops the batch.</summary>
+    ''' <summary>Runs a batch of one statement: it gives its rows or its count, or its error.</summary>
     Private Function Execute(batch As String, ps As List(Of Param)) As Byte()
         Dim isRpc = ps IsNot Nothing
         Return Reply(Sub(w)
                          Dim fail = 0
                          Try
-                             Dim statements = TSql.Translate(batch)
-                             For k = 0 To statements.Count - 1
-                                 Dim st = statements(k), more = If(isRpc OrElse k < statements.Count - 1, DoneMore, 0)
+                             Dim st = TSql.Translate(batch), more = If(isRpc, DoneMore, 0)
+                             If st Is Nothing Then
+                                 If Not isRpc Then Done(w, DoneToken, 0, 0, 0)
+                             Else
                                  Using cmd As New NpgsqlCommand(st.Sql, pg)
                                      For Each p In If(ps, New List(Of Param))
                                          cmd.Parameters.Add(New NpgsqlParameter(p.Name, p.Type) With {.Value = p.Value})
@@ -245,8 +210,7 @@ Public Class TdsSession
                                          End If
                                      End Using
                                  End Using
-                             Next
-                             If statements.Count = 0 AndAlso Not isRpc Then Done(w, DoneToken, 0, 0, 0)
+                             End If
                          Catch ex As Exception
                              ErrorToken(w, If(TypeOf ex Is PostgresException, DirectCast(ex, PostgresException).MessageText, ex.Message))
                              fail = DoneError
