@@ -113,10 +113,7 @@ Public Module Conexiones
             todos(campoValor) = 0
             tabla.Rows.InsertAt(todos, 0)
         End If
-        combo.DataSource = Nothing
-        combo.DisplayMember = "Nombre"
-        combo.ValueMember = campoValor
-        combo.DataSource = tabla
+        LigaCombo(combo, tabla, campoValor)
     End Sub
 
     ''' Liga al combo los usuarios que pueden autorizar, encabezados por "SELECCIONAR" con valor 0.
@@ -129,9 +126,14 @@ Public Module Conexiones
         ninguno("ID") = 0
         ninguno("Nombre") = "SELECCIONAR"
         tabla.Rows.InsertAt(ninguno, 0)
+        LigaCombo(combo, tabla, "ID")
+    End Sub
+
+    ''' Liga la tabla de usuarios al combo: se ve el nombre, el valor es la columna nombrada.
+    Private Sub LigaCombo(ByVal combo As ComboBox, ByVal tabla As DataTable, ByVal campoValor As String)
         combo.DataSource = Nothing
         combo.DisplayMember = "Nombre"
-        combo.ValueMember = "ID"
+        combo.ValueMember = campoValor
         combo.DataSource = tabla
     End Sub
 

@@ -229,30 +229,8 @@ Partial Public Class PruebasPedidosSinInv
         Assert.That(Renglon("8800000003").Cells("ColAutorizado").Value, [Is].EqualTo("SI"))
     End Sub
 
-    <Test>
-    Public Sub PedidoNuevoEnCapturaConElNumeroQueSigue()
-        Dim siguiente = Format(Val(Valor("Select Max(Pedido) From Pedidos Where Pedido Between '0000000000' And '9999999999'")) + 1, "0000000000")
-        Clic("CmdNuevo")
-        Assert.That(Campo(Of TabControl)(forma, "SSTab").SelectedTab.Name, [Is].EqualTo("TabPedidos"))
-        Campo(Of ComboBox)(forma, "CmbSucursal").Text = "07"
-        Campo(Of TextBox)(forma, "TxtCodProveedor").Text = "9001"
-        Campo(Of ComboBox)(forma, "CmbLimiteCompras").Text = "L9"
-        Campo(Of TextBox)(forma, "TxtIdCliente").Text = "C1"
-        Campo(Of TextBox)(forma, "TxtConcepto").Text = "PEDIDO NUEVO"
-        Using mensajes As New Dialogos()
-            Clic("CmdAceptar")
-            Assert.That(mensajes.Todos, Does.Contain(siguiente))
-        End Using
-
-        Dim datos = CStr(Valor("Select Estatus + '|' + TempAutorizado + '|' + Confirmo + '|' + EstatusImp + '|' + Tipo + '|' + Id_Sucursal + '|' + " &
-                               "Id_Comprador + '|' + Id_Cliente + '|' + Id_Usuario From Pedidos Where Pedido = @p0", siguiente))
-        Assert.That(datos, [Is].EqualTo("Captura|PENDIENTE|PENDIENTE|NO|SININVENT|07|ADMIN|C1|ADMIN"))
-        Assert.That(Campo(Of TabControl)(forma, "SSTab").SelectedTab.Name, [Is].EqualTo("TabIndice"))
-        Assert.That(Renglon(siguiente).Cells("ColEstatus").Value, [Is].EqualTo("Captura"))
-        Assert.That(Renglon(siguiente).Cells("ColAutorizado").Value, [Is].EqualTo("PENDIENTE"))
-    End Sub
-
-    ''' Da de alta en la pantalla (Nuevo, lo que haga llena, Aceptar) un pedido del proveedor 9001; devuelve su número.
+    ''' Da de alta en la pantalla (Nuevo, lo que haga llena, Aceptar) un pedido del proveedor 9001 con el
+    ''' número que sigue, que el aviso da; devuelve ese número.
     Private Function PedidoNuevo(Optional ByVal sucursal As String = "01", Optional ByVal llena As Action = Nothing) As String
         Dim numero = Format(Val(Valor("Select Max(Pedido) From Pedidos Where Pedido Between '0000000000' And '9999999999'")) + 1, "0000000000")
         Clic("CmdNuevo")
@@ -260,11 +238,27 @@ Partial Public Class PruebasPedidosSinInv
         Campo(Of TextBox)(forma, "TxtCodProveedor").Text = "9001"
         Campo(Of TextBox)(forma, "TxtConcepto").Text = "PEDIDO NUEVO"
         If llena IsNot Nothing Then llena()
-        Using New Dialogos()
+        Using mensajes As New Dialogos()
             Clic("CmdAceptar")
+            Assert.That(mensajes.Todos, Does.Contain(numero))
         End Using
         Return numero
     End Function
+
+    <Test>
+    Public Sub PedidoNuevoEnCapturaConElNumeroQueSigue()
+        Dim siguiente = PedidoNuevo("07", Sub()
+                                              Assert.That(Campo(Of TabControl)(forma, "SSTab").SelectedTab.Name, [Is].EqualTo("TabPedidos"))
+                                              Campo(Of ComboBox)(forma, "CmbLimiteCompras").Text = "L9"
+                                              Campo(Of TextBox)(forma, "TxtIdCliente").Text = "C1"
+                                          End Sub)
+        Dim datos = CStr(Valor("Select Estatus + '|' + TempAutorizado + '|' + Confirmo + '|' + EstatusImp + '|' + Tipo + '|' + Id_Sucursal + '|' + " &
+                               "Id_Comprador + '|' + Id_Cliente + '|' + Id_Usuario From Pedidos Where Pedido = @p0", siguiente))
+        Assert.That(datos, [Is].EqualTo("Captura|PENDIENTE|PENDIENTE|NO|SININVENT|07|ADMIN|C1|ADMIN"))
+        Assert.That(Campo(Of TabControl)(forma, "SSTab").SelectedTab.Name, [Is].EqualTo("TabIndice"))
+        Assert.That(Renglon(siguiente).Cells("ColEstatus").Value, [Is].EqualTo("Captura"))
+        Assert.That(Renglon(siguiente).Cells("ColAutorizado").Value, [Is].EqualTo("PENDIENTE"))
+    End Sub
 
     <Test>
     Public Sub DosPedidosNuevosSeguidosGuardanLoQueMuestraSuEncabezado()

@@ -1,9 +1,6 @@
 '------------------------------------------------------------------------------
 ' Arranque de la aplicación (My.Application): la forma principal es MdiPrincipal.
 '------------------------------------------------------------------------------
-Option Strict On
-Option Explicit On
-
 Namespace My
 
     Partial Friend Class MyApplication
