@@ -65,10 +65,9 @@ Public Class frmAutorizaciones
         If ChkFechas.Checked = True Then
             Sql_Text = Sql_Text + " And FechaSolicitud  >= @FechaIni                    "
             ParametrosSql.Add(New SqlParameter("@FechaIni", Format(dpFechaIni.Value, "yyyy/MM/dd")))
-            Sql_Text = Sql_Text + " And FechaSolicitud  <= @FechaFin                    "
-            ' Both bounds are dates at midnight, so a FechaSolicitud with a time later on the end
-            ' day is not included.
-            ParametrosSql.Add(New SqlParameter("@FechaFin", Format(dpFechaFin.Value, "yyyy/MM/dd")))
+            Sql_Text = Sql_Text + " And FechaSolicitud  < @FechaFin                     "
+            ' The end bound is midnight after the end day, so every time on the end day is included.
+            ParametrosSql.Add(New SqlParameter("@FechaFin", Format(dpFechaFin.Value.AddDays(1), "yyyy/MM/dd")))
         Else
             'Solo trae mensuales...
             Sql_Text = Sql_Text + " And Year (FechaSolicitud)  = @Ejercicio                             "

@@ -134,8 +134,8 @@ L0:
         End If
         ' TIPO and CLAVE are compared upper-cased, so "c1" colours the same as "C1". Values
         ' outside C1 to C5 and 01 to 05 keep the default cell colour.
-        TIPO = Grid.Rows(e.RowIndex).Cells("ColTIPO").Value.ToString
-        CLAVE = Grid.Rows(e.RowIndex).Cells("COLCLAVE").Value.ToString
+        TIPO = Convert.ToString(Grid.Rows(e.RowIndex).Cells("ColTIPO").Value)
+        CLAVE = Convert.ToString(Grid.Rows(e.RowIndex).Cells("COLCLAVE").Value)
         If UCase(TIPO) = "C1" Then
             Grid.Rows(e.RowIndex).Cells("ColTIPO").Style.BackColor = Color.LemonChiffon
         ElseIf UCase(TIPO) = "C2" Then

@@ -39,7 +39,7 @@ Partial Public Class frmAbcSolicitudes
 
             Dim cmdTmp As New SqlCommand(cStrSql, Conexiones.Glb_cnnServer())
             cmdTmp.Parameters.AddWithValue("@Pedido", Trim(Pedido))
-            Dim drTmp As SqlDataReader = cmdTmp.ExecuteReader()
+            Dim drTmp As SqlDataReader = cmdTmp.ExecuteReader(CommandBehavior.CloseConnection)
 
             Dim I As Integer = 0
 
@@ -107,6 +107,7 @@ Partial Public Class frmAbcSolicitudes
                 Total.Text = ""
                 CargarPedido = False
             End If
+            drTmp.Close()
 
         ElseIf UCase(Trim(TipoPedidos)) = "COTIZACION" Or UCase(Trim(TipoPedidos)) = "TRASLADO" Or UCase(Trim(TipoPedidos)) = "ACOND" Or UCase(Trim(TipoPedidos)) = "TALLER" Or UCase(Trim(TipoPedidos)) = "GARANTIA" Then
             Dim cStrSql As String = ""
@@ -145,7 +146,7 @@ Partial Public Class frmAbcSolicitudes
 
             Dim cmdTmp As New SqlCommand(cStrSql, Conexiones.Glb_cnnServer())
             cmdTmp.Parameters.AddWithValue("@Pedido", Trim(Pedido))
-            Dim drTmp As SqlDataReader = cmdTmp.ExecuteReader()
+            Dim drTmp As SqlDataReader = cmdTmp.ExecuteReader(CommandBehavior.CloseConnection)
 
             ' An Integer starts at 0, so the first row writes the header just like in the other
             ' branches.
@@ -209,6 +210,7 @@ Partial Public Class frmAbcSolicitudes
                 Total.Text = ""
                 CargarPedido = False
             End If
+            drTmp.Close()
         Else
 
             ' Service lines carry a free-text Concepto instead of an item, so there is no join to
@@ -227,7 +229,7 @@ Partial Public Class frmAbcSolicitudes
 
             Dim cmdTmp As New SqlCommand(cStrSql, Conexiones.Glb_cnnServer())
             cmdTmp.Parameters.AddWithValue("@Pedido", Trim(Pedido))
-            Dim drTmp As SqlDataReader = cmdTmp.ExecuteReader()
+            Dim drTmp As SqlDataReader = cmdTmp.ExecuteReader(CommandBehavior.CloseConnection)
 
             Dim I As Integer = 0
 
@@ -284,6 +286,7 @@ Partial Public Class frmAbcSolicitudes
                 Total.Text = ""
                 CargarPedido = False
             End If
+            drTmp.Close()
         End If
 
     End Function

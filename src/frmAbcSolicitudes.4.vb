@@ -317,8 +317,10 @@ Partial Public Class frmAbcSolicitudes
     ''' </summary>
     Private Sub btnCargarPedido1_Click(sender As Object, e As EventArgs) Handles btnCargarPedido1.Click
         If cmbTipoPedido1.Text = "" Then cmbTipoPedido1.Text = "SIN INVENTARIO"
+        ' The slot stays out of the e-mail unless this load succeeds.
+        ChkOK1.Checked = False
 
-        ' An empty order number only clears the slot. ChkOK1 keeps its previous state.
+        ' An empty order number only clears the slot.
         If txtPedido1.Text = "" Then
             LimpiaControles(txtEmpresa1, txtSucursal1, txtLimite1, txtTotal1, DpFecha1)
             Exit Sub
@@ -345,6 +347,7 @@ Partial Public Class frmAbcSolicitudes
     ''' </summary>
     Private Sub btnCargarPedido2_Click(sender As Object, e As EventArgs) Handles btnCargarPedido2.Click
         If cmbTipoPedido2.Text = "" Then cmbTipoPedido2.Text = "SIN INVENTARIO"
+        ChkOK2.Checked = False
 
         If txtPedido2.Text = "" Then
             LimpiaControles(txtEmpresa2, txtSucursal2, txtLimite2, txtTotal2, DpFecha2)
@@ -370,6 +373,7 @@ Partial Public Class frmAbcSolicitudes
         If cmbTipoPedido3.Text = "" Then
             cmbTipoPedido3.Text = "SIN INVENTARIO"
         End If
+        ChkOK3.Checked = False
         If txtPedido3.Text = "" Then
             LimpiaControles(txtEmpresa3, txtSucursal3, txtLimite3, txtTotal3, DpFecha3)
             Exit Sub

@@ -12,6 +12,7 @@ Partial Public Class frmAbcSolicitudes
         If cmbTipoPedido4.Text = "" Then
             cmbTipoPedido4.Text = "SIN INVENTARIO"
         End If
+        ChkOK4.Checked = False
 
         If txtPedido4.Text = "" Then
 
@@ -50,6 +51,7 @@ Partial Public Class frmAbcSolicitudes
         If cmbTipoPedido5.Text = "" Then
             cmbTipoPedido5.Text = "SIN INVENTARIO"
         End If
+        ChkOK5.Checked = False
 
 
         If txtPedido5.Text = "" Then
@@ -188,9 +190,10 @@ Partial Public Class frmAbcSolicitudes
 
         Cursor = Cursors.WaitCursor
 
-        ' The success message needs both the send result and CorreoEnviado to be true. The order
-        ' updates and inserts below run whatever the outcome of the send.
+        ' The success message needs both the send result and CorreoEnviado to be true. When the
+        ' mail did not go out, no order is changed and the form keeps its data.
         If Conexiones.EnviarCorreo(Correo, "") And CorreoEnviado Then MsgBox("Las solicitudes de compra se registraron correctamente en el sistema", MsgBoxStyle.Information, "Correo Enviado a : " & Trim(cmbCorreoPara.Text))
+        If Not CorreoEnviado Then Cursor = Cursors.Default : Exit Sub
 
 
         ' Only the ChkOK boxes decide which orders are written. The check above on the message

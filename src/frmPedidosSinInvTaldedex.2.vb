@@ -170,7 +170,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         ' The parameters must come from the same EstableceSql call that produced Sql.
         cmd.Parameters.AddRange(ParametrosSql.ToArray())
         Dim reader As SqlDataReader
-        reader = cmd.ExecuteReader()
+        reader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Dim Contador As Integer
         Contador = 0
         Barra.Value = 0
@@ -294,6 +294,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         reader = Nothing
         Exit Sub
 ErrRellenaGrid:
+        If reader IsNot Nothing Then reader.Close()
         reader = Nothing
         Me.Cursor = Cursors.Default
         Barra.Value = Barra.Maximum

@@ -69,7 +69,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         Cmd = New SqlClient.SqlCommand(SQL, Conexiones.Glb_cnnServer)
         Cmd.Parameters.AddWithValue("@Empresa", Trim(Glb_Id_Empresa))
         Cmd.Parameters.AddWithValue("@Pedido", Trim(TxtPedido.Text))
-        Dr = Cmd.ExecuteReader
+        Dr = Cmd.ExecuteReader(CommandBehavior.CloseConnection)
         ' The grid is cleared only after the query has run, so if ExecuteReader fails the previous
         ' rows stay on screen.
         GridSucursales.Rows.Clear()
@@ -98,9 +98,11 @@ Partial Public Class frmPedidosSinInvTaldedex
 
             End While
         End If
+        Dr.Close()
         Me.Cursor = Cursors.Default
         Exit Sub
 e_RellenaGridSuc:
+        If Dr IsNot Nothing Then Dr.Close()
         Me.Cursor = Cursors.Default
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGridSuc )")
     End Sub
@@ -132,7 +134,7 @@ e_RellenaGridSuc:
         Cmd = New SqlClient.SqlCommand(SQL, Conexiones.Glb_cnnServer)
         Cmd.Parameters.AddWithValue("@Empresa", Trim(Glb_Id_Empresa))
         Cmd.Parameters.AddWithValue("@Pedido", Trim(TxtPedido.Text))
-        Dr = Cmd.ExecuteReader
+        Dr = Cmd.ExecuteReader(CommandBehavior.CloseConnection)
         ' The grid is cleared only after the query has run, so the old lines stay if ExecuteReader
         ' fails.
         GridArti.Rows.Clear()
@@ -171,8 +173,10 @@ e_RellenaGridSuc:
                               FormatNumber(SIva, 4), _
                              "")
         GridArti.Rows(GridArti.Rows.Count - 1).DefaultCellStyle.BackColor = Color.Yellow
+        Dr.Close()
         Exit Sub
 e_Rellena:
+        If Dr IsNot Nothing Then Dr.Close()
         Me.Cursor = Cursors.Default
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGridArti )")
 

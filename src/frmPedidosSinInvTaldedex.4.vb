@@ -65,7 +65,7 @@ Partial Public Class frmPedidosSinInvTaldedex
                         FrmComSolicitaAutorizacion.txtDeptoAutoriza.Text = "CONTROL"
                         FrmComSolicitaAutorizacion.txtMovimiento.Text = NetVariables.NumPedido
                         FrmComSolicitaAutorizacion.txtConcepto.Text = Grid.Rows(renglon).Cells("Comentarios").Value
-                        FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format(Date.Now, "dd/MM/yyyy hh:mm:ss")
+                        FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format(Date.Now, "dd/MM/yyyy HH:mm:ss")
                         FrmComSolicitaAutorizacion.Opacity = 0.9
                         ' Modal. The grid is not reloaded after the request form closes.
                         FrmComSolicitaAutorizacion.ShowDialog()
@@ -210,7 +210,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         Sql = Sql & " From Pedidos P Inner join  Proveedores PR "
         Sql = Sql & " on P.Id_Empresa = PR.Id_Empresa and P.Proveedor = PR.Proveedor "
         Sql = Sql & " inner join PedidoServicios PS  "
-        Sql = Sql & " on P.Id_Empresa = PR.Id_Empresa and P.pedido = PS.Pedido "
+        Sql = Sql & " on P.Id_Empresa = PS.Id_Empresa and P.pedido = PS.Pedido "
         Sql = Sql & " Where "
         ' Each single quote is doubled so it stays inside the literal. For example, O'1 becomes
         ' 'O''1'.
@@ -239,7 +239,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         cmd = New SqlClient.SqlCommand(sSql, Conexiones.Glb_cnnServer)
 
         'Se ejecuta la consulta
-        rstReporte = cmd.ExecuteReader()
+        rstReporte = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Me.Cursor = Cursors.WaitCursor
 
         ' The company globals used in the loop (name, address, RFC, phone) are loaded here before
@@ -307,7 +307,9 @@ Partial Public Class frmPedidosSinInvTaldedex
         Exit Function
 
 Error_Reporte:
+        If rstReporte IsNot Nothing Then rstReporte.Close()
         rstReporte = Nothing
+        Me.Cursor = Cursors.Default
         GeneraReportePedidoSinInv = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidosSinInv )")
 
@@ -332,7 +334,7 @@ Error_Reporte:
         cmd.Parameters.AddRange(Parametros.ToArray)
 
         'Se ejecuta la consulta
-        rstReporte = cmd.ExecuteReader()
+        rstReporte = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Me.Cursor = Cursors.WaitCursor
 
         If rstReporte.HasRows = True Then
@@ -398,7 +400,9 @@ Error_Reporte:
         Exit Function
 
 Error_Reporte:
+        If rstReporte IsNot Nothing Then rstReporte.Close()
         rstReporte = Nothing
+        Me.Cursor = Cursors.Default
         GeneraReportePedidosSinInventariar = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidosSinInventariar )")
 

@@ -101,7 +101,7 @@ Partial Public Class frmPedidosSinInvTaldedex
         cmd2.Parameters.AddRange(Parametros.ToArray)
         Dim reader2 As SqlClient.SqlDataReader
         Dim cnnInserta As SqlClient.SqlConnection
-        reader2 = cmd2.ExecuteReader
+        reader2 = cmd2.ExecuteReader(CommandBehavior.CloseConnection)
         Cursor = Cursors.WaitCursor
         If reader2.HasRows Then
             Do While reader2.Read
@@ -157,7 +157,9 @@ Partial Public Class frmPedidosSinInvTaldedex
         reader2 = Nothing
         Exit Function
 salir:
+        If reader2 IsNot Nothing Then reader2.Close()
         reader2 = Nothing
+        Cursor = Cursors.Default
         GeneraReportePedidosResumido = False
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( GeneraReportePedidosResumido )")
     End Function

@@ -101,7 +101,7 @@ Public Class frmVerBoletasFletes
 
         Dim Renglon As Integer
         Dim Suma As Integer
-        Rsg = Cmd.ExecuteReader()
+        Rsg = Cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Grid.Rows.Clear()
         Renglon = 0
         Suma = 0
@@ -133,6 +133,7 @@ Public Class frmVerBoletasFletes
         Rsg = Nothing
         Exit Sub
 L0:
+        If Rsg IsNot Nothing Then Rsg.Close()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGridBoletas )")
     End Sub
     Private Function MuestraDatosPedido(ByVal Pedido As String) As Boolean
@@ -143,7 +144,7 @@ L0:
         Sql = EstableceSql(Trim(Pedido), Trim(CmbTipo.Text))
         Dim Cmd As SqlCommand = New SqlCommand(Sql, Glb_cnnServer)
         Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
-        Rsg = Cmd.ExecuteReader()
+        Rsg = Cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Dim Renglon As Integer
         Renglon = 0
         MuestraDatosPedido = False
@@ -182,6 +183,7 @@ L0:
         Rsg = Nothing
         Exit Function
 L0:
+        If Rsg IsNot Nothing Then Rsg.Close()
         Rsg = Nothing
         MuestraDatosPedido = False
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( TraerDatosFolioCaso )")
@@ -233,10 +235,10 @@ L0:
             If UCase(Trim(TxtEstatus.Text)) = "CAPTURA" Or UCase(Trim(TxtEstatus.Text)) = "CANCPOS" Then
                 If UCase(Trim(TxtConfirmo.Text)) = "NO" Or UCase(Trim(TxtConfirmo.Text)) = "PENDIENTE" Then
                     If MsgBox("Eliminar Boleta : " & BoletaDet & " Del Movimiento", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar") = MsgBoxResult.Yes Then
-                        ' The row leaves the grid only when EliminaBoletaFletesDet returns True;
-                        ' otherwise the grid stays as it was.
+                        ' The grid is reloaded, with its total, only when EliminaBoletaFletesDet
+                        ' returns True; otherwise the grid stays as it was.
                         If EliminaBoletaFletesDet(Trim(MovimientoDet), Trim(BoletaDet), Trim(TxtTipo.Text)) = True Then
-                            Grid.Rows.RemoveAt(Grid.CurrentCell.RowIndex)
+                            RellenaGridBoletas(Trim(TxtPedido.Text))
                             Exit Sub
                         End If
                     End If

@@ -193,6 +193,12 @@ Public Class PruebasAbcSolicitudes
         Assert.That(avisos.Single(), [Does].Contain("Debe Ser de 10 Cifras"))
         Assert.That({Caja("txtEmpresa4").Text, Caja("txtSucursal4").Text, Caja("txtLimite4").Text, Caja("txtTotal4").Text},
                     [Is].EqualTo({"", "", "", ""}))
+        Assert.That(Marca(4), [Is].False)
+
+        ' Vaciar el número y cargar limpia el lugar y lo deja fuera del correo.
+        ocupado()
+        Assert.That(Carga(4, "", "INVENTARIO"), [Is].Empty)
+        Assert.That(Marca(4), [Is].False)
 
         ocupado()
         avisos = Carga(4, NoEsSolicitud, "INVENTARIO")
@@ -262,6 +268,16 @@ Public Class PruebasAbcSolicitudes
         Dim avisos = Envia(SinPermiso, "AUMENTO")
         Assert.That(avisos.Single(), [Does].Contain("no tiene permiso de autorizar solicitudes de tipo 'PEDIDOS'"))
         Assert.That(avisos.Single(), [Does].Contain(SinPermiso))
+
+        ' Si el correo no sale, nada se registra y la forma conserva sus pedidos.
+        Ejecuta("Update Gob_Usuarios Set Correo = '' Where Usuario = 'SUPCOMP'")
+        Try
+            avisos = Envia(Supervisor, "AUMENTO")
+        Finally
+            Ejecuta("Update Gob_Usuarios Set Correo = 'supervisor@localhost' Where Usuario = 'SUPCOMP'")
+        End Try
+        Assert.That(avisos.Last(), [Does].Contain("No se pudo enviar el correo"))
+        Assert.That({Caja("txtPedido1").Text, CStr(Marca(1))}, [Is].EqualTo({Inventario, "True"}))
 
         Assert.That(Directory.GetFiles(carpeta, "*.eml"), [Is].Empty)
         Assert.That(Solicitudes(), [Is].EqualTo(antes))

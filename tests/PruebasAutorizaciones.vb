@@ -109,6 +109,8 @@ Public Class PruebasAutorizaciones
         Assert.That(Lista(), [Is].EqualTo({"AUT0000004"}))
         Assert.That(Grid.Rows(0).Cells("ColEstatus").Style.BackColor, [Is].EqualTo(Color.LightPink))
 
+        ' El último día del rango entra completo, no solo su medianoche.
+        Ejecuta("Update comhistorialAutorizaciones Set FechaSolicitud = @p0 Where Pedido = 'AUT0000002'", Date.Today.AddHours(15))
         Campo(Of CheckBox)(forma, "ChkFechas").Checked = True
         Campo(Of DateTimePicker)(forma, "dpFechaIni").Value = Date.Today.AddMonths(-3)
         Campo(Of DateTimePicker)(forma, "dpFechaFin").Value = Date.Today
@@ -208,16 +210,17 @@ Public Class PruebasAutorizaciones
         Ejecuta("Update Pedidos Set Estatus = 'ACTUALIZAD' Where Pedido = 'AUT0000003'")
 
         Dim renglones As String() = Nothing
-        Dim quedan As Integer
+        Dim quedan As Integer, total As String = Nothing
         Assert.That(Boletas("AUT0000001", Sub(f)
                                                Dim g = Campo(Of DataGridView)(f, "Grid")
                                                renglones = g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ColBoleta").Value) & ":" & CStr(r.Cells("ColPesoNeto").Value)).ToArray()
                                                g.CurrentCell = g.Rows(0).Cells("ColSuprimir")
                                                Invoca(f, "Grid_CellContentClick", g, New DataGridViewCellEventArgs(0, 0))
                                                quedan = g.Rows.Count
+                                               total = CStr(g.Rows(quedan - 1).Cells("ColPesoNeto").Value)
                                            End Sub))
         Assert.That(renglones, [Is].EqualTo({"B1:12,340", "B2:8,760", ":21,100"}))
-        Assert.That(quedan, [Is].EqualTo(2))
+        Assert.That({quedan.ToString(), total}, [Is].EqualTo({"2", "8,760"}))
         Assert.That(Valor("Select Count(*) From RelBoletasFletesPedido Where Pedido = 'AUT0000001'"), [Is].EqualTo(1))
 
         Boletas("AUT0000003", Sub(f)

@@ -152,6 +152,8 @@ Partial Public Class PruebasPedidosSinInv
             Dim numero = PedidoConRenglones("01", "FLETE", "MANIOBRAS")
             ' Autorizado en frmAutorizaciones (PruebasAutorizaciones); se actualiza aquí.
             Ejecuta("Update Pedidos Set TempAutorizado = 'SI' Where Pedido = @p0", numero)
+            ' Un renglón de otra empresa con el mismo número de pedido no entra en la impresión.
+            Ejecuta("Insert Into PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto) Values ('02', @p0, 9, 'AJENO')", numero)
             Selecciona(numero)
             Using New Dialogos()
                 Clic("CmdActualizar")
