@@ -317,11 +317,12 @@ Public Class FrmAnalisisMasivoFacturas
     Private Function ExtraerZip(ByVal rutaZip As String) As List(Of String)
         Dim resultado As New List(Of String)
         Try
-            ' There is one folder per ZIP file name under the user's temp path. Extraction
-            ' overwrites existing files, and entrada.Name drops any folder inside the ZIP, so
-            ' every entry lands directly in this folder.
+            ' There is one folder per ZIP (its name and a hash of its full path) under the user's
+            ' temp path, so two ZIPs of the same name in different folders do not share it.
+            ' Extraction overwrites existing files, and entrada.Name drops any folder inside the
+            ' ZIP, so every entry lands directly in this folder.
             Dim carpetaTemp As String = Path.Combine(Path.GetTempPath(), "AnalisisCFDI",
-                                                     Path.GetFileNameWithoutExtension(rutaZip))
+                                                     Path.GetFileNameWithoutExtension(rutaZip) & "_" & Path.GetFullPath(rutaZip).GetHashCode().ToString("X8"))
             If Not Directory.Exists(carpetaTemp) Then Directory.CreateDirectory(carpetaTemp)
 
             Using zip As ZipArchive = ZipFile.OpenRead(rutaZip)

@@ -133,7 +133,7 @@ Public Class frmAutorizaciones
         Cursor = Cursors.WaitCursor
         With New SqlCommand(sql, Glb_cnnServer())
             .Parameters.AddRange(ParametrosSql.ToArray())
-            rs = .ExecuteReader
+            rs = .ExecuteReader(CommandBehavior.CloseConnection)
             With rs
                 If .HasRows Then
                     While .Read()
@@ -177,6 +177,8 @@ Public Class frmAutorizaciones
         Exit Sub
 
 L3:
+        If rs IsNot Nothing Then rs.Close()
+        Cursor = Cursors.Default
         MsgBox(Err.Description, vbOKOnly, "Error ( RellenaGrid )")
 
     End Sub

@@ -71,9 +71,9 @@ Partial Public Class frmAbcSolicitudes
         Mensaje = ""
 
         SubTit = "<body align='center' bgcolor='#FF0000'> " 'Encabezado
-        SubTit = "<table width='100%'>"
+        SubTit &= "<table width='100%'>"
         SubTit = SubTit & "<tr><td>" & NumAumento() & "-" & txtAsunto.Text & " - " & cmbNombreSolicita.Text & "</td></tr>"
-        SubTit = SubTit & "<tr><td>" & DameCorreo(Trim(cmbNombreSolicita.Text)) & "<tr><td>"
+        SubTit = SubTit & "<tr><td>" & DameCorreo(Trim(cmbNombreSolicita.Text)) & "</td></tr>"
         SubTit = SubTit & (Trim(Str) & "</table>")
         SubTit &= "<br><hr>"
 

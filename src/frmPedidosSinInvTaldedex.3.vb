@@ -28,9 +28,9 @@ Partial Public Class frmPedidosSinInvTaldedex
 
     Private Sub CmdModificaArticulos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdModificaArticulos.Click
         Dim TxtArticulo As String
-        ' RellenaGridArti always appends a totals row, so after a successful load this grid holds
-        ' at least one row even when the order has no lines.
-        If GridArti.Rows.Count < 1 Then
+        ' RellenaGridArti always appends a totals row last; it holds no line, so selecting it is
+        ' refused like an empty grid.
+        If GridArti.Rows.Count < 1 OrElse GridArti.CurrentCell.RowIndex = GridArti.Rows.Count - 1 Then
             MsgBox("Selecciona Una Celda Valida e Intenta de Nuevo La Funcion", MsgBoxStyle.Information, "Celda Invalida")
             Exit Sub
         End If
@@ -212,13 +212,14 @@ e_Rellena:
     End Sub
 
     Private Sub txtProveedor_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProveedor.LostFocus
-        ' If the provider lookup raises an error, it is ignored and txtProveedorConsulta keeps its
-        ' previous text.
+        ' If the provider lookup raises an error, it is ignored and txtProveedorConsulta is left
+        ' empty.
         On Error Resume Next
         If IsNumeric(txtProveedor.Text) = False Then
             txtProveedor.Text = ""
             txtProveedorConsulta.Text = ""
         Else
+            txtProveedorConsulta.Text = ""
             txtProveedorConsulta.Text = TraeProveedor(Trim(txtProveedor.Text), "", "PROVEEDOR")
         End If
     End Sub
@@ -282,8 +283,9 @@ e_Rellena:
                 Exit Sub
             Else
                 ' A first result of zero means the order was removed. Any other value leaves the
-                ' screen unchanged and shows no message.
+                ' screen unchanged and says the order was not removed.
                 If Val(PRO_SP_EliminaPedidosCompras(Trim(Glb_Id_Empresa), Trim(Sucursal), Trim(Pedido))(0)) <> 0 Then
+                    MsgBox("El Pedido de Compra : " & Trim(Pedido) & " No Pudo Ser Eliminado ", MsgBoxStyle.Critical, "Pedido No Cancelado")
 
                 Else
                     MsgBox("El Pedido de Compra : " & Trim(Pedido) & " Ha Sido Eliminado ", MsgBoxStyle.Information, "Pedido Cancelado")

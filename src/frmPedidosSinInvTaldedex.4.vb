@@ -99,8 +99,8 @@ Partial Public Class frmPedidosSinInvTaldedex
     Private Sub CmdQuitaArticulos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdQuitaArticulos.Click
         Dim Articulo As String
 
-        ' Stops on an empty item grid before CurrentCell is read.
-        If GridArti.Rows.Count < 1 Then
+        ' Stops on an empty item grid before CurrentCell is read, and on the totals row.
+        If GridArti.Rows.Count < 1 OrElse GridArti.CurrentCell.RowIndex = GridArti.Rows.Count - 1 Then
             MsgBox("Selecciona Una Celda Valida e Intenta de Nuevo La Funcion", MsgBoxStyle.Information, "Celda Invalida")
             Exit Sub
         End If
@@ -136,7 +136,7 @@ Partial Public Class frmPedidosSinInvTaldedex
     Private Sub CmdConsultaArticulos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdConsultaArticulos.Click
         Dim Articulo As String
 
-        If GridArti.Rows.Count < 1 Then
+        If GridArti.Rows.Count < 1 OrElse GridArti.CurrentCell.RowIndex = GridArti.Rows.Count - 1 Then
             MsgBox("Selecciona Una Celda Valida e Intenta de Nuevo La Funcion", MsgBoxStyle.Information, "Celda Invalida")
             Exit Sub
         End If
