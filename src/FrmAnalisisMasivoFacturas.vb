@@ -322,7 +322,8 @@ Public Class FrmAnalisisMasivoFacturas
             ' Extraction overwrites existing files, and entrada.Name drops any folder inside the
             ' ZIP, so every entry lands directly in this folder.
             Dim carpetaTemp As String = Path.Combine(Path.GetTempPath(), "AnalisisCFDI",
-                                                     Path.GetFileNameWithoutExtension(rutaZip) & "_" & Path.GetFullPath(rutaZip).GetHashCode().ToString("X8"))
+                                                     Path.GetFileNameWithoutExtension(rutaZip) & "_" &
+                                                     Path.GetFullPath(rutaZip).GetHashCode().ToString("X8"))
             If Not Directory.Exists(carpetaTemp) Then Directory.CreateDirectory(carpetaTemp)
 
             Using zip As ZipArchive = ZipFile.OpenRead(rutaZip)
