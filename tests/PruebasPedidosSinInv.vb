@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Pedidos sin inventario, abiertos desde el menú de la ventana principal: la lista y sus filtros,
 ''' alta, consulta, cambio del encabezado, cancelación y actualización de pedidos (renglones,
-''' autorización, impresión y reportes en PruebasPedidosSinInv.2.vb).
+''' autorización, impresión y reportes en PruebasPedidosSinInv.RenglonesYReportes.vb).
 ''' </summary>
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Partial Public Class PruebasPedidosSinInv
